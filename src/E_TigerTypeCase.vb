@@ -1,0 +1,114 @@
+''' <summary>
+''' Each variant carries an explicit value, and values 4, 41 and 56 are unused, so the numbers are
+''' not contiguous.
+''' </summary>
+Public Enum E_TigerTypeCase
+    Normal_1 = 1
+    selvetec_2 = 2
+    TallaTix_3 = 3
+    ''' <summary>
+    ''' The jump from 3 to 5 is intended; 4 has no variant.
+    ''' </summary>
+    Obrenia_5 = 5
+    security_6 = 6
+    MILERIA_7 = 7
+    dorledex_8 = 8
+    dorvanexผลิตภัณ์_9 = 9
+    LorroVan_10 = 10
+    velbenex_11 = 11
+    welvetro_12 = 12
+    cynenix_รับเบอร์_13 = 13
+    BralaLin_14 = 14
+    Soltezo_15 = 15
+    welterex_16 = 16
+    MineBex_17 = 17
+    Eldevex_18 = 18
+    norrolio_19 = 19
+    mimero_20 = 20
+    belviza_21 = 21
+    pritavel_22 = 22
+    calrotix_แมนูแฟคเจอริ่ง_23 = 23
+    SelreTro_24 = 24
+    DrateFen_25 = 25
+    prilatix_26 = 26
+    บริษัท_dornevex_พรอพเพอร์ตี้_จำกัด_27 = 27
+    norrolix_28 = 28
+    calvirexจำกัด_29 = 29
+    solrevex_30 = 30
+    renrovel_31 = 31
+    valbedor_32 = 32
+    velrania_33 = 33
+    welrorex_34 = 34
+    alvalin_1996_35 = 35
+    obtetra_36 = 36
+    Jalvetor_37 = 37
+    Calnotix_38 = 38
+    บริษัทixrera_39 = 39
+    renrorix_40 = 40
+    บริษัทdorvanexจำกัด_42 = 42
+    บริษัทquaroria_43 = 43
+    ValroVan_44 = 44
+    บริษัทlorlanix_จำกัด_45 = 45
+    dorrato_ประเทศไทย_จำกัด_46 = 46
+    minenia_จำกัด_สำนักงานใหญ่_47 = 47
+    welrobex_48 = 48
+    บริษัทwellaria_ประเทศไทย_จำกัด_49 = 49
+    cydaren_50 = 50
+    lannevia_51 = 51
+    welredexจำกัด_52 = 52
+    elraren_จำกัด_53 = 53
+    landero_จำกัด_54 = 54
+    symetiaจำกัด_55 = 55
+    ''' <summary>
+    ''' The jump from 55 to 57 is intended; 56 has no variant.
+    ''' </summary>
+    lorvetroจำกัด_57 = 57
+    ห้างหุ้นส่วนจำกัด_selmelio_eSmartPay = 58
+    บริษัท_draravia_โกลด์_จำกัด_59 = 59
+    สยาม_cynenix_จำกัด_60 = 60
+    บริษัทselraniaจำกัด_61_eSmartPay = 61
+    บริษัทmelterenประเทศไทยจำกัด_62 = 62
+    บริษัท_welvetro_เน็ตเวิร์ค_จำกัด_63 = 63
+    vallario_จำกัด_สำนักงานใหญ่_64 = 64
+    บริษัท_galvotro_65 = 65
+    บริษัท_melviria_จำกัด_eSmartPay_66 = 66
+    บริษัท_fentetraจำกัด_eSmartPay_67 = 67
+    บริษัท_evrevex_จำกัด_68 = 68
+    บริษัท_dorlelia_จำกัด_69 = 69
+    บริษัท_drarovik_จำกัด_70 = 70
+    บริษัท_brivavex_จำกัด_71 = 71
+    บริษัท_welsato_จำกัด_72 = 72
+    บริษัท_welviren_จำกัด_73 = 73
+    บริษัท_talvevel_จำกัด_สำนักงานใหญ่_74 = 74
+    บริษัท_peltalorจำกัด_75 = 75
+    บริษัทtalbenia_76 = 76
+    บริษัท_โรงงานผลิตเวชภัณฑ์belnevex_1971 = 77
+    บริษัทcysalinจำกัด_78 = 78
+    บริษัทixnotecจำกัด_79 = 79
+    บริษัท_quanolio_จำกัด_80 = 80
+    บริษัท_solberia_81 = 81
+    บริษัท_dranolix_จำกัด_มหาชน_82 = 82
+    บริษัท_obvoniaจำกัด_83 = 83
+    บริษัท_jallator_จำกัด_84 = 84
+    บริษัท_torterix_พร็อพเพอร์ตี้_จำกัด_85 = 85
+    บริษัท_lorvivel_จำกัด_86 = 86
+    บรษัท_mirebex_87 = 87
+    บริษัท_zensalor_จำกัด_88 = 88
+    บริษัท_melvidor_89 = 89
+    บริษัท_elvivo_แคปปิตอล_กรุ๊ป_โฮลดิ้งส์_จำกัด_90 = 90
+    บริษัท_zenlevik_จำกัด_91 = 91
+    บริษัท_welbevik_จำกัด_92 = 92
+    บริษัท_syvevan_เคมีคอล_จํากัด_93 = 93
+    บริษัท_torvero_จำกัด_94 = 94
+    บริษัท_daldelor_จำกัด_95 = 95
+    บริษัท_lanrarex_พร็อพเพอร์ตี้_จำกัด_96 = 96
+    บริษัท_beldetro_มาร์เก็ตติ้ง_97 = 97
+    บริษัท_mirelio_จำกัด_98 = 98
+    บริษัท_pelneria_โฮลดิ้ง_จำกัด_99 = 99
+    บริษัท_talrivo_ประเทศไทย_จำกัด_100 = 100
+    บริษัท_dorberix_จำกัด_101 = 101
+    บริษัท_syvira_จำกัด_102 = 102
+    บริษัท_calratix_จำกัด_103 = 103
+    บริษัท_renvivio_กรุ๊ป_โฮลดิ้งส์_จำกัด_104 = 104
+    บริษัท_galtemex_คอนสตรัคชั่น_จำกัด_105 = 105
+End Enum
