@@ -14,11 +14,11 @@ Public Class ConnLoadTableMaster
     Dim sqlStr As String
 
     ''' <summary>
-    ''' da_Table has no declared type, so it is Object and GetDataset is bound late; any object with
+    ''' da_Table is typed Object, so GetDataset is bound late; any object with
     ''' a GetDataset taking a dataset, a query and a table name fits, and a mismatch shows only at
     ''' run time.
     ''' </summary>
-    Public Function ADM_GroupUser(ByVal ds_Table As DataSet, ByVal da_Table) As DataSet
+    Public Function ADM_GroupUser(ByVal ds_Table As DataSet, ByVal da_Table As Object) As DataSet
         Try
             ' On the first load the table is not yet in the dataset, so Tables returns Nothing and
             ' Clear throws; the empty Catch lets the load go on. Clear drops old rows but keeps
@@ -30,7 +30,7 @@ Public Class ConnLoadTableMaster
         da_Table.GetDataset(ds_Table, sqlStr, "ADM_GroupUser")
         Return (ds_Table)
     End Function
-    Public Function COM_Company(ByVal ds_Table As DataSet, ByVal da_Table) As DataSet
+    Public Function COM_Company(ByVal ds_Table As DataSet, ByVal da_Table As Object) As DataSet
         Try
             ds_Table.Tables("COM_Company").Clear()
         Catch ex As Exception
@@ -39,7 +39,7 @@ Public Class ConnLoadTableMaster
         da_Table.GetDataset(ds_Table, sqlStr, "COM_Company")
         Return (ds_Table)
     End Function
-    Public Function ADM_User(ByVal ds_Table As DataSet, ByVal da_Table) As DataSet
+    Public Function ADM_User(ByVal ds_Table As DataSet, ByVal da_Table As Object) As DataSet
         Try
             ds_Table.Tables("ADM_User").Clear()
         Catch ex As Exception
@@ -49,7 +49,7 @@ Public Class ConnLoadTableMaster
         Return (ds_Table)
     End Function
 
-    Public Function PNM_Province(ByVal ds_Table As DataSet, ByVal da_Table) As DataSet
+    Public Function PNM_Province(ByVal ds_Table As DataSet, ByVal da_Table As Object) As DataSet
         Try
             ds_Table.Tables("PNM_Province").Clear()
         Catch ex As Exception
@@ -59,7 +59,7 @@ Public Class ConnLoadTableMaster
         Return (ds_Table)
     End Function
 
-    Public Function PNM_Amphur(ByVal ds_Table As DataSet, ByVal da_Table) As DataSet
+    Public Function PNM_Amphur(ByVal ds_Table As DataSet, ByVal da_Table As Object) As DataSet
         Try
             ds_Table.Tables("PNM_Amphur").Clear()
         Catch ex As Exception
@@ -68,7 +68,7 @@ Public Class ConnLoadTableMaster
         da_Table.GetDataset(ds_Table, sqlStr, "PNM_Amphur")
         Return (ds_Table)
     End Function
-    Public Function PNM_District(ByVal ds_Table As DataSet, ByVal da_Table) As DataSet
+    Public Function PNM_District(ByVal ds_Table As DataSet, ByVal da_Table As Object) As DataSet
         Try
             ds_Table.Tables("PNM_District").Clear()
         Catch ex As Exception
@@ -77,7 +77,7 @@ Public Class ConnLoadTableMaster
         da_Table.GetDataset(ds_Table, sqlStr, "PNM_District")
         Return (ds_Table)
     End Function
-    Public Function PNM_Cmb1(ByVal ds_Table As DataSet, ByVal da_Table) As DataSet
+    Public Function PNM_Cmb1(ByVal ds_Table As DataSet, ByVal da_Table As Object) As DataSet
         Try
             ds_Table.Tables("PNM_Cmb1").Clear()
         Catch ex As Exception
@@ -86,7 +86,7 @@ Public Class ConnLoadTableMaster
         da_Table.GetDataset(ds_Table, sqlStr, "PNM_Cmb1")
         Return (ds_Table)
     End Function
-    Public Function PNM_Cmb2(ByVal ds_Table As DataSet, ByVal da_Table) As DataSet
+    Public Function PNM_Cmb2(ByVal ds_Table As DataSet, ByVal da_Table As Object) As DataSet
         Try
             ds_Table.Tables("PNM_Cmb2").Clear()
         Catch ex As Exception
@@ -95,7 +95,7 @@ Public Class ConnLoadTableMaster
         da_Table.GetDataset(ds_Table, sqlStr, "PNM_Cmb2")
         Return (ds_Table)
     End Function
-    Public Function PNM_Cmb3(ByVal ds_Table As DataSet, ByVal da_Table) As DataSet
+    Public Function PNM_Cmb3(ByVal ds_Table As DataSet, ByVal da_Table As Object) As DataSet
         Try
             ds_Table.Tables("PNM_Cmb3").Clear()
         Catch ex As Exception
@@ -104,7 +104,7 @@ Public Class ConnLoadTableMaster
         da_Table.GetDataset(ds_Table, sqlStr, "PNM_Cmb3")
         Return (ds_Table)
     End Function
-    Public Function PNM_Cmb4(ByVal ds_Table As DataSet, ByVal da_Table) As DataSet
+    Public Function PNM_Cmb4(ByVal ds_Table As DataSet, ByVal da_Table As Object) As DataSet
         Try
             ds_Table.Tables("PNM_Cmb4").Clear()
         Catch ex As Exception
@@ -113,7 +113,7 @@ Public Class ConnLoadTableMaster
         da_Table.GetDataset(ds_Table, sqlStr, "PNM_Cmb4")
         Return (ds_Table)
     End Function
-    Public Function PNM_Cmb5(ByVal ds_Table As DataSet, ByVal da_Table) As DataSet
+    Public Function PNM_Cmb5(ByVal ds_Table As DataSet, ByVal da_Table As Object) As DataSet
         Try
             ds_Table.Tables("PNM_Cmb5").Clear()
         Catch ex As Exception
@@ -122,7 +122,7 @@ Public Class ConnLoadTableMaster
         da_Table.GetDataset(ds_Table, sqlStr, "PNM_Cmb5")
         Return (ds_Table)
     End Function
-    Public Function PNM_Cmb6(ByVal ds_Table As DataSet, ByVal da_Table) As DataSet
+    Public Function PNM_Cmb6(ByVal ds_Table As DataSet, ByVal da_Table As Object) As DataSet
         Try
             ds_Table.Tables("PNM_Cmb6").Clear()
         Catch ex As Exception

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Editing modes for data entry screens. Each value is set explicitly from 0 to 5, so
+''' Editing modes for data entry screens. Each value is set explicitly from 0 to 9, so
 ''' reordering the members does not change the integers that are stored or compared.
 ''' </summary>
 Public Enum mDBType
@@ -13,6 +13,10 @@ Public Enum mDBType
     NODATA = 3
     EditOnly = 4
     NoDataNoADE = 5
+    Search = 6
+    DisplayByNo = 7
+    Defalt = 8
+    Standard = 9
 End Enum
 
 ''' <summary>

@@ -98,6 +98,7 @@ Partial Public Class frmApproveToPerson
         Me.Splitter1 = New System.Windows.Forms.Splitter
         Me.ButtonBar1 = New Janus.Windows.ButtonBar.ButtonBar
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog
+        Me.StatusBar1 = New System.Windows.Forms.StatusBar
         Me.Label6 = New System.Windows.Forms.Label
         Me.ButtonBarContainerControl1.SuspendLayout()
         CType(Me.gexTree, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -597,7 +598,7 @@ Partial Public Class frmApproveToPerson
         Me.ComboBox1.Name = "ComboBox1"
         Me.ComboBox1.Size = New System.Drawing.Size(38, 21)
         Me.ComboBox1.TabIndex = 71
-        Me.ComboBox1.Tag = "PMKApproveCaseLeaveSunday"
+        Me.ComboBox1.Tag = "JALTELIXApproveCaseLeaveSunday"
         Me.ComboBox1.Visible = False
         '
         'txtPMK6
@@ -938,6 +939,10 @@ Partial Public Class frmApproveToPerson
         Me.ControlBox = False
         Me.Controls.Add(Me.XpGradientPanel1)
         Me.Controls.Add(Me.tlbMenubar)
+        Me.StatusBar1.Panels.AddRange(New System.Windows.Forms.StatusBarPanel() {Me.StatusBarPanel4, Me.Sta_showcode, Me.Sta_showrecord, Me.sta_status})
+        Me.StatusBar1.ShowPanels = True
+        Me.StatusBar1.Name = "StatusBar1"
+        Me.Controls.Add(Me.StatusBar1)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.KeyPreview = True

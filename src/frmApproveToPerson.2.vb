@@ -46,7 +46,7 @@ Partial Public Class frmApproveToPerson
             _iCmb = value
         End Set
     End Property
-    Private ReadOnly Property GetExec(ByVal xKey As DataRowState) As connExecute
+    Default Friend ReadOnly Property GetExec(ByVal xKey As DataRowState) As connExecute
         Get
             Dim cExec As New connExecute()
             Select Case xKey
@@ -58,7 +58,7 @@ Partial Public Class frmApproveToPerson
                         cExec.sqlStr = "insert into TAM_Approvegroup(groupcode,personid1," & _
                                       "personid2,personid3,remark,companyid,personid4," & _
                                       "personid5,personid6) values (?,?,?,?,?,?,?,?,?)"
-                        If Sys.TypeCaseProcess = TypeCaseProcess.jalronia_ประเทศไทยจำกัด_283 Then
+                        If Sys.TypeCaseProcess = TypeCaseProcess.คิมเบอร์ลี่ย์_คล๊าค_ประเทศไทยจำกัด_283 Then
                             cExec.sqlStr = "insert into TAM_Approvegroup(groupcode,personid1," & _
                               "personid2,personid3,remark,companyid,personid4," & _
                               "personid5,personid6,viewpersonid1,viewpersonid2) values (?,?,?,?,?,?,?,?,?,?,?)"
@@ -131,7 +131,7 @@ Partial Public Class frmApproveToPerson
                     End If
 
                     If m_OtLeave = "ot" Then
-                        If Sys.TypeCaseProcess = TypeCaseProcess.jalronia_ประเทศไทยจำกัด_283 Then
+                        If Sys.TypeCaseProcess = TypeCaseProcess.คิมเบอร์ลี่ย์_คล๊าค_ประเทศไทยจำกัด_283 Then
                             cExec.sqlParameter_Value("@p10", "NM", Nothing)
                             cExec.sqlParameter_Value("@p11", "NM", Nothing)
                         End If
@@ -172,7 +172,7 @@ Partial Public Class frmApproveToPerson
                         cExec.sqlStr = "update TAM_Approvegroup set groupcode=? ,personid1=?," & _
                                        "personid2=?,personid3=?,remark=?,companyid=?,personid4=?," & _
                                        "personid5=?,personid6=? where groupid=?"
-                        If Sys.TypeCaseProcess = TypeCaseProcess.jalronia_ประเทศไทยจำกัด_283 Then
+                        If Sys.TypeCaseProcess = TypeCaseProcess.คิมเบอร์ลี่ย์_คล๊าค_ประเทศไทยจำกัด_283 Then
                             cExec.sqlStr = "update TAM_Approvegroup set groupcode=? ,personid1=?," & _
                                            "personid2=?,personid3=?,remark=?,companyid=?,personid4=?," & _
                                            "personid5=?,personid6=?,viewpersonid1=?,viewpersonid2=? where groupid=?"
@@ -243,7 +243,7 @@ Partial Public Class frmApproveToPerson
                     End If
 
                     If m_OtLeave = "ot" Then
-                        If Sys.TypeCaseProcess = TypeCaseProcess.jalronia_ประเทศไทยจำกัด_283 Then
+                        If Sys.TypeCaseProcess = TypeCaseProcess.คิมเบอร์ลี่ย์_คล๊าค_ประเทศไทยจำกัด_283 Then
                             cExec.sqlParameter_Value("@p11", "NM", Nothing)
                             cExec.sqlParameter_Value("@p12", "NM", Nothing)
                         End If

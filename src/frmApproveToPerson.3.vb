@@ -4,8 +4,8 @@ Partial Public Class frmApproveToPerson
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Comma-joined approval steps for leave under the JALTELIX_30 process. Only HasDataError sets
-    ''' it here.
+    ''' Another name for PMKApprovePattern, which holds the comma-joined approval steps for leave
+    ''' under the PMK_30 process; nothing sets this one.
     ''' </summary>
     Private JALTELIXApprovePattern As String
 
@@ -15,12 +15,6 @@ Partial Public Class frmApproveToPerson
     Friend WithEvents txtJALTELIX6 As System.Windows.Forms.TextBox
     Friend WithEvents txtJALTELIX5 As System.Windows.Forms.TextBox
     Friend WithEvents txtJALTELIX4 As System.Windows.Forms.TextBox
-
-    ''' <summary>
-    ''' Request type that decides which checks run. It is compared with "welfare", "allowance",
-    ''' "allegro", "ot" and "leave", and Option Compare Text makes those comparisons ignore case.
-    ''' </summary>
-    Public Property m_OtLeave As String
 
     ''' <summary>
     ''' Returns True after showing a message and moving focus to the first failing field. Returns
@@ -148,7 +142,7 @@ Partial Public Class frmApproveToPerson
                     End If
                 End If
 
-                If Sys.TypeCaseProcess = TypeCaseProcess.pelretro_dramevel_ประเทศไทยจำกัด_283 Then
+                If Sys.TypeCaseProcess = TypeCaseProcess.คิมเบอร์ลี่ย์_คล๊าค_ประเทศไทยจำกัด_283 Then
                     If m_OtLeave = "ot" Then
                         ' For this client and OT, the first two viewer combos are reported as the
                         ' approver and HR.
@@ -166,13 +160,13 @@ Partial Public Class frmApproveToPerson
 
                 ' Step checks run only for leave under this process. Every other case returns
                 ' False after the combo checks above.
-                If Sys.TypeCaseProcess = TypeCaseProcess.JALTELIX_30 AndAlso m_OtLeave = "leave" Then
+                If Sys.TypeCaseProcess = TypeCaseProcess.PMK_30 AndAlso m_OtLeave = "leave" Then
                     Dim fTxt As TextBox = Nothing
                     msg = ""
                     ' Rebuilt on every call as the comma-joined steps of the filled rows, in row
                     ' order. For example, rows 1, 2 and 4 with steps 1, 0, 2 give "1,0,2". When a
                     ' check fails, it keeps only the part built so far.
-                    JALTELIXApprovePattern = ""
+                    PMKApprovePattern = ""
 
                     'เริ่มต้น รายการลำดับที่เท่าไหร่
                     Dim chkStepJALTELIX As Integer = 0
@@ -189,7 +183,7 @@ Partial Public Class frmApproveToPerson
                                 ' The text converts to Integer implicitly. Blank or non-numeric
                                 ' text throws and is taken as step 0, so it never fails the range
                                 ' check.
-                                chkStepJALTELIX = txtJALTELIX1.Text.Trim
+                                chkStepJALTELIX = txtPMK1.Text.Trim
                             Catch ex As Exception
                                 chkStepJALTELIX = 0
                             End Try
@@ -202,10 +196,10 @@ Partial Public Class frmApproveToPerson
                                 Else
                                     msg = "ผู้อนุมัติ 1"
                                 End If
-                                fTxt = txtJALTELIX1
+                                fTxt = txtPMK1
                                 GoTo _Msg
                             Else
-                                JALTELIXApprovePattern = chkStepJALTELIX
+                                PMKApprovePattern = chkStepJALTELIX
 
                                 'เช็คว่าตัวที่ กรอกไป คือตัวไหน
                                 curr = chkStepJALTELIX
@@ -220,7 +214,7 @@ Partial Public Class frmApproveToPerson
                         If mcc_PersonID2.Text <> "" Then
                             chkStepJALTELIX = -1
                             Try
-                                chkStepJALTELIX = txtJALTELIX2.Text.Trim
+                                chkStepJALTELIX = txtPMK2.Text.Trim
                             Catch ex As Exception
                                 chkStepJALTELIX = 0
                             End Try
@@ -234,13 +228,13 @@ Partial Public Class frmApproveToPerson
                                 Else
                                     msg = "ผู้อนุมัติ 2"
                                 End If
-                                fTxt = txtJALTELIX2
+                                fTxt = txtPMK2
                                 GoTo _Msg
                             Else
-                                If JALTELIXApprovePattern.Trim <> "" Then
-                                    JALTELIXApprovePattern &= ","
+                                If PMKApprovePattern.Trim <> "" Then
+                                    PMKApprovePattern &= ","
                                 End If
-                                JALTELIXApprovePattern &= chkStepJALTELIX
+                                PMKApprovePattern &= chkStepJALTELIX
 
                                 'เช็คว่าตัวที่ กรอกไป คือตัวไหน
                                 curr = chkStepJALTELIX
@@ -255,7 +249,7 @@ Partial Public Class frmApproveToPerson
                         If mcc_PersonID3.Text <> "" Then
                             chkStepJALTELIX = -1
                             Try
-                                chkStepJALTELIX = txtJALTELIX3.Text.Trim
+                                chkStepJALTELIX = txtPMK3.Text.Trim
                             Catch ex As Exception
                                 chkStepJALTELIX = 0
                             End Try
@@ -266,13 +260,13 @@ Partial Public Class frmApproveToPerson
                                 Else
                                     msg = "ผู้อนุมัติ 3"
                                 End If
-                                fTxt = txtJALTELIX3
+                                fTxt = txtPMK3
                                 GoTo _Msg
                             Else
-                                If JALTELIXApprovePattern.Trim <> "" Then
-                                    JALTELIXApprovePattern &= ","
+                                If PMKApprovePattern.Trim <> "" Then
+                                    PMKApprovePattern &= ","
                                 End If
-                                JALTELIXApprovePattern &= chkStepJALTELIX
+                                PMKApprovePattern &= chkStepJALTELIX
 
                                 'เช็คว่าตัวที่ กรอกไป คือตัวไหน
                                 curr = chkStepJALTELIX
@@ -287,7 +281,7 @@ Partial Public Class frmApproveToPerson
                         If mcc_PersonID4.Text <> "" Then
                             chkStepJALTELIX = -1
                             Try
-                                chkStepJALTELIX = txtJALTELIX4.Text.Trim
+                                chkStepJALTELIX = txtPMK4.Text.Trim
                             Catch ex As Exception
                                 chkStepJALTELIX = 0
                             End Try
@@ -298,13 +292,13 @@ Partial Public Class frmApproveToPerson
                                 Else
                                     msg = "ผู้อนุมัติ 4"
                                 End If
-                                fTxt = txtJALTELIX4
+                                fTxt = txtPMK4
                                 GoTo _Msg
                             Else
-                                If JALTELIXApprovePattern.Trim <> "" Then
-                                    JALTELIXApprovePattern &= ","
+                                If PMKApprovePattern.Trim <> "" Then
+                                    PMKApprovePattern &= ","
                                 End If
-                                JALTELIXApprovePattern &= chkStepJALTELIX
+                                PMKApprovePattern &= chkStepJALTELIX
 
                                 'เช็คว่าตัวที่ กรอกไป คือตัวไหน
                                 curr = chkStepJALTELIX
@@ -319,7 +313,7 @@ Partial Public Class frmApproveToPerson
                         If mcc_PersonID5.Text <> "" Then
                             chkStepJALTELIX = -1
                             Try
-                                chkStepJALTELIX = txtJALTELIX5.Text.Trim
+                                chkStepJALTELIX = txtPMK5.Text.Trim
                             Catch ex As Exception
                                 chkStepJALTELIX = 0
                             End Try
@@ -330,13 +324,13 @@ Partial Public Class frmApproveToPerson
                                 Else
                                     msg = "ผู้อนุมัติ 5"
                                 End If
-                                fTxt = txtJALTELIX5
+                                fTxt = txtPMK5
                                 GoTo _Msg
                             Else
-                                If JALTELIXApprovePattern.Trim <> "" Then
-                                    JALTELIXApprovePattern &= ","
+                                If PMKApprovePattern.Trim <> "" Then
+                                    PMKApprovePattern &= ","
                                 End If
-                                JALTELIXApprovePattern &= chkStepJALTELIX
+                                PMKApprovePattern &= chkStepJALTELIX
 
                                 'เช็คว่าตัวที่ กรอกไป คือตัวไหน
                                 curr = chkStepJALTELIX
@@ -353,7 +347,7 @@ Partial Public Class frmApproveToPerson
                         If mcc_PersonID6.Text <> "" Then
                             chkStepJALTELIX = -1
                             Try
-                                chkStepJALTELIX = txtJALTELIX6.Text.Trim
+                                chkStepJALTELIX = txtPMK6.Text.Trim
                             Catch ex As Exception
                                 chkStepJALTELIX = 0
                             End Try
@@ -364,13 +358,13 @@ Partial Public Class frmApproveToPerson
                                 Else
                                     msg = "ผู้อนุมัติ 6"
                                 End If
-                                fTxt = txtJALTELIX6
+                                fTxt = txtPMK6
                                 GoTo _Msg
                             Else
-                                If JALTELIXApprovePattern.Trim <> "" Then
-                                    JALTELIXApprovePattern &= ","
+                                If PMKApprovePattern.Trim <> "" Then
+                                    PMKApprovePattern &= ","
                                 End If
-                                JALTELIXApprovePattern &= chkStepJALTELIX
+                                PMKApprovePattern &= chkStepJALTELIX
 
                                 'เช็คว่าตัวที่ กรอกไป คือตัวไหน
                                 curr = chkStepJALTELIX
@@ -425,7 +419,19 @@ _Msg:
         Return False
     End Function
 
+    ''' <summary>
+    ''' Takes the log values from the group row: as it is to be saved, or as it was before a delete.
+    ''' </summary>
     Private Sub _BeforeSave()
-
+        Dim r As DataRow = ds_DataLoad.Tables("TAM_Approvegroup").Rows(0)
+        Dim v As DataRowVersion = If(r.RowState = DataRowState.Deleted, DataRowVersion.Original, DataRowVersion.Current)
+        logGroupCode = r("groupcode", v) & ""
+        logPerson1 = r("personid1", v) & ""
+        logPerson2 = r("personid2", v) & ""
+        logPerson3 = r("personid3", v) & ""
+        logPerson4 = r("personid4", v) & ""
+        logPerson5 = r("personid5", v) & ""
+        logPerson6 = r("personid6", v) & ""
+        logRemark = r("remark", v) & ""
     End Sub
 End Class

@@ -319,7 +319,7 @@ Partial Public Class frmApproveToPerson
                                 cn.parameter("@p14", mcc_ViewPersonID5.Value)
                             End If
                             If m_OtLeave = "ot" Then
-                                If TypeCaseProcess = TypeCaseProcess.jalronia_ประเทศไทยจำกัด_283 Then
+                                If Sys.TypeCaseProcess = TypeCaseProcess.คิมเบอร์ลี่ย์_คล๊าค_ประเทศไทยจำกัด_283 Then
                                     cn.parameter("@p10", mcc_ViewPersonID1.Value)
                                     cn.parameter("@p11", mcc_ViewPersonID2.Value)
                                 End If
@@ -356,7 +356,7 @@ Partial Public Class frmApproveToPerson
                                 cn.parameter("@p15", groupid)
                             End If
                             If m_OtLeave = "ot" Then
-                                If TypeCaseProcess = TypeCaseProcess.jalronia_ประเทศไทยจำกัด_283 Then
+                                If Sys.TypeCaseProcess = TypeCaseProcess.คิมเบอร์ลี่ย์_คล๊าค_ประเทศไทยจำกัด_283 Then
                                     cn.parameter("@p10", mcc_ViewPersonID1.Value)
                                     cn.parameter("@p11", mcc_ViewPersonID2.Value)
                                     cn.parameter("@p12", groupid)
@@ -383,14 +383,14 @@ Partial Public Class frmApproveToPerson
                         cn.parameterClear()
                         groupid = CInt(cn.ExecuteScalar)
                     End If
-                    If TypeCaseProcess = TypeCaseProcess.JALTELIX_30 AndAlso m_OtLeave = "leave" Then
+                    If Sys.TypeCaseProcess = TypeCaseProcess.PMK_30 AndAlso m_OtLeave = "leave" Then
                         If ds_DataLoad.Tables("TAM_Approvegroup").Rows(0).RowState <> DataRowState.Deleted Then
                             ' The groupid is concatenated into the text rather than bound, so only
                             ' @p1 and @p2 need to be supplied here.
                             cn.sqlStr = "update TAM_ApproveLeaveGroup set pmkapprovepattern=? , JALTELIXApproveCaseLeaveSunday=? where groupid=" & groupid
                             cn.cmdTxt()
                             cn.parameterClear()
-                            cn.sqlParameter_Value("@p1", "C", JALTELIXApprovePattern)
+                            cn.sqlParameter_Value("@p1", "C", PMKApprovePattern)
                             ' Val returns 0 for empty or non-numeric text and reads only the
                             ' leading number, so "2 days" stores 2 and a blank box stores 0.
                             cn.sqlParameter_Value("@p2", "I", Val(ComboBox1.Text))
@@ -398,7 +398,7 @@ Partial Public Class frmApproveToPerson
                             cn.parameterClear()
                         End If
                     End If
-                    If TypeCaseProcess = TypeCaseProcess.telrevexเอ็นจิ้น_136 AndAlso m_OtLeave = "ot" Then
+                    If Sys.TypeCaseProcess = TypeCaseProcess.คูโบต้าเอ็นจิ้น_136 AndAlso m_OtLeave = "ot" Then
                         If ds_DataLoad.Tables("TAM_Approvegroup").Rows(0).RowState <> DataRowState.Deleted Then
                             cn.sqlStr = "update TAM_ApproveGroup set Email_NorrarixEngine=? where groupid=" & groupid
                             cn.cmdTxt()
@@ -418,7 +418,7 @@ Partial Public Class frmApproveToPerson
                     End If
 
 
-                    If TypeCaseProcess = TypeCaseProcess.fenvavex_233 Then
+                    If Sys.TypeCaseProcess = TypeCaseProcess.โคเบลโก้_233 Then
                         ' For fenvavex_233 the notsendmail flag exists only for OT, leave and time
                         ' in/out. Other modules never reach the update, so a table without the
                         ' column is never touched.

@@ -5,7 +5,6 @@ Partial Public Class frmApproveToPerson
 #Region " Windows Form Designer generated code "
     'DefNav
     'user defined
-    Public Property m_OtLeave() As String
 
 #End Region
 

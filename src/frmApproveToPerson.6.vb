@@ -3,13 +3,6 @@ Option Compare Text
 Partial Public Class frmApproveToPerson
     Inherits Form
 
-    ''' <summary>
-    ''' Picks which approval-group table is checked. Under Option Compare Text the match ignores
-    ''' case, so "OT" selects the same branch as "ot". Any value not listed, including Nothing or an
-    ''' empty string, falls through to TAM_ApproveTimeInoutGroup.
-    ''' </summary>
-    Public Property m_OtLeave As String
-
 
     ''' <summary>
     ''' Lists the current company's approval groups where at least one of the six approver slots

@@ -121,7 +121,7 @@ Partial Public Class frmApproveToPerson
         End Try
         ' The no-mail flag applies only under this process type and only for ot, leave and
         ' timeinout.
-        If Sys.TypeCaseProcess = TypeCaseProcess.fenvavex_233 Then
+        If Sys.TypeCaseProcess = TypeCaseProcess.โคเบลโก้_233 Then
             If m_OtLeave = "ot" OrElse m_OtLeave = "leave" OrElse m_OtLeave = "timeinout" Then
                 ' The box is unchecked first so that a group with no row or a null value shows
                 ' unchecked, rather than keeping the previous group's state. CBool of a null
@@ -135,34 +135,34 @@ Partial Public Class frmApproveToPerson
         End If
 
         ' The level pattern applies only to leave approvals under this process type.
-        If Sys.TypeCaseProcess = TypeCaseProcess.JALTELIX_30 AndAlso m_OtLeave = "leave" Then 'ผู้อนุมัติ
+        If Sys.TypeCaseProcess = TypeCaseProcess.PMK_30 AndAlso m_OtLeave = "leave" Then 'ผู้อนุมัติ
             ComboBox1.Visible = True
             Label4.Visible = True
             ' All six boxes are cleared before loading so that a group with a shorter or empty
             ' pattern does not keep levels from the previous group.
-            txtJALTELIX1.Text = ""
-            txtJALTELIX2.Text = ""
-            txtJALTELIX3.Text = ""
-            txtJALTELIX4.Text = ""
-            txtJALTELIX5.Text = ""
-            txtJALTELIX6.Text = ""
+            txtPMK1.Text = ""
+            txtPMK2.Text = ""
+            txtPMK3.Text = ""
+            txtPMK4.Text = ""
+            txtPMK5.Text = ""
+            txtPMK6.Text = ""
             Dim sSplit As String
             Try
                 ' Appending "" turns a null column into an empty string, so a group with no
                 ' pattern takes the Exit Sub below instead of failing.
-                sSplit = ds_DataLoad.Tables("TAM_Approvegroup").Rows(0)("JALTELIXApprovePattern") & ""
+                sSplit = ds_DataLoad.Tables("TAM_Approvegroup").Rows(0)("pmkapprovepattern") & ""
                 ' This block is the last step of LoadData, so leaving here skips nothing else. The
                 ' six boxes stay blank.
                 If sSplit = "" Then Exit Sub
                 ' The queue hands out the boxes in level order. Each comma-separated value goes to
                 ' the next box.
                 Dim Sortlevel As New Queue(Of TextBox)
-                Sortlevel.Enqueue(txtJALTELIX1)
-                Sortlevel.Enqueue(txtJALTELIX2)
-                Sortlevel.Enqueue(txtJALTELIX3)
-                Sortlevel.Enqueue(txtJALTELIX4)
-                Sortlevel.Enqueue(txtJALTELIX5)
-                Sortlevel.Enqueue(txtJALTELIX6)
+                Sortlevel.Enqueue(txtPMK1)
+                Sortlevel.Enqueue(txtPMK2)
+                Sortlevel.Enqueue(txtPMK3)
+                Sortlevel.Enqueue(txtPMK4)
+                Sortlevel.Enqueue(txtPMK5)
+                Sortlevel.Enqueue(txtPMK6)
                 ' For example, "A,B,C" fills boxes 1 to 3 and leaves 4 to 6 blank. Values are not
                 ' trimmed, so "A, B" puts " B" in box 2.
                 Dim split As String() = sSplit.Split(","c)
@@ -173,12 +173,12 @@ Partial Public Class frmApproveToPerson
                 Next
             Catch ex As Exception
                 ' On any failure no partial pattern is shown. All levels are blanked together.
-                txtJALTELIX1.Text = ""
-                txtJALTELIX2.Text = ""
-                txtJALTELIX3.Text = ""
-                txtJALTELIX4.Text = ""
-                txtJALTELIX5.Text = ""
-                txtJALTELIX6.Text = ""
+                txtPMK1.Text = ""
+                txtPMK2.Text = ""
+                txtPMK3.Text = ""
+                txtPMK4.Text = ""
+                txtPMK5.Text = ""
+                txtPMK6.Text = ""
             End Try
         End If
     End Sub

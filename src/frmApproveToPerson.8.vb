@@ -56,13 +56,13 @@ Partial Class frmApproveToPerson
         End If
         ' This runs after the hiding above, so for this process type the third approver field and
         ' its grid column show again whatever Ck_TypeProgram_Eco is.
-        If TypeCaseProcessชุดเล็ก = E_TigerTypeCase.ยูอินดัสเทรียล_50 Then
+        If TypeCaseProcessชุดเล็ก = E_TigerTypeCase.cydaren_50 Then
             lbl_personid3.Visible = True
             mcc_PersonID3.Visible = True
             gexTree.RootTable.Columns("personid3").Visible = True
 
         End If
-        If TypeCaseProcess = TypeCaseProcess.คูโบต้าเอ็นจิ้น_136 AndAlso m_OtLeave = "ot" Then
+        If Sys.TypeCaseProcess = TypeCaseProcess.คูโบต้าเอ็นจิ้น_136 AndAlso m_OtLeave = "ot" Then
             lbl_norrarix_engin.Visible = True
             txt_norrarix_engin.Visible = True
         Else
@@ -91,14 +91,14 @@ Partial Class frmApproveToPerson
 
 
         chkFenlador.Visible = False
-        If TypeCaseProcess = TypeCaseProcess.โคเบลโก้_233 Then
+        If Sys.TypeCaseProcess = TypeCaseProcess.โคเบลโก้_233 Then
             If m_OtLeave = "ot" OrElse m_OtLeave = "leave" OrElse m_OtLeave = "timeinout" Then
                 chkFenlador.Visible = True
             End If
         End If
 
 
-        If TypeCaseProcess = TypeCaseProcess.F_and_N_51 Then
+        If Sys.TypeCaseProcess = TypeCaseProcess.F_and_N_51 Then
             If m_OtLeave = "leave" Then
                 Label3.Text = "Acknowledge"
             End If
@@ -141,7 +141,7 @@ Partial Class frmApproveToPerson
 
         ' This runs after the Tags are cleared for non-allegro types, so only this process type
         ' with OT gets view-person Tags.
-        If TypeCaseProcess = TypeCaseProcess.คิมเบอร์ลี่ย์_คล๊าค_ประเทศไทยจำกัด_283 Then
+        If Sys.TypeCaseProcess = TypeCaseProcess.คิมเบอร์ลี่ย์_คล๊าค_ประเทศไทยจำกัด_283 Then
             If m_OtLeave = "ot" Then
                 mcc_ViewPersonID1.Tag = "viewpersonid1"
                 mcc_ViewPersonID2.Tag = "viewpersonid2"
@@ -280,7 +280,7 @@ Partial Class frmApproveToPerson
                 CheckBox1.Checked = False
             End Try
         ElseIf m_OtLeave = "allowance" Then
-            If TypeCaseProcess = TypeCaseProcess.โคเบลโก้_233 Then
+            If Sys.TypeCaseProcess = TypeCaseProcess.โคเบลโก้_233 Then
                 CheckBox1.Visible = True
                 Try
                     Try
@@ -344,7 +344,7 @@ Partial Class frmApproveToPerson
             End If
         End If
         ' The six PMK fields and their label and combo appear only for PMK leave setups.
-        If TypeCaseProcess = TypeCaseProcess.PMK_30 AndAlso m_OtLeave = "leave" Then
+        If Sys.TypeCaseProcess = TypeCaseProcess.PMK_30 AndAlso m_OtLeave = "leave" Then
             txtPMK1.Visible = True
             txtPMK2.Visible = True
             txtPMK3.Visible = True
@@ -366,7 +366,7 @@ Partial Class frmApproveToPerson
         Label6.Visible = False
         ' As with the Tags, the view-person boxes hidden just above come back only for this
         ' process type with OT.
-        If TypeCaseProcess = TypeCaseProcess.คิมเบอร์ลี่ย์_คล๊าค_ประเทศไทยจำกัด_283 Then
+        If Sys.TypeCaseProcess = TypeCaseProcess.คิมเบอร์ลี่ย์_คล๊าค_ประเทศไทยจำกัด_283 Then
             If m_OtLeave = "ot" Then
                 Label6.Text = "HR"
                 Label6.Visible = True
@@ -472,7 +472,7 @@ Partial Class frmApproveToPerson
             frmCopy.ToolStripMenuItemCost.Enabled = False
         End If
         ' The Allegro target is offered only for that process type.
-        If TypeCaseProcess <> TypeCaseProcess.อัลเลโกร_200 Then
+        If Sys.TypeCaseProcess <> TypeCaseProcess.อัลเลโกร_200 Then
             frmCopy.ToolStripMenuAllegro.Visible = False
         End If
         Try

@@ -124,5 +124,130 @@ Partial Public Class frmApproveToPerson
     ''' </summary>
     Dim logRemark As String
     Dim logGroupCode As String
+    Friend WithEvents StatusBar1 As System.Windows.Forms.StatusBar
+
+    ''' <summary>
+    ''' Sets the toolbar through Sys.ToolsBarADE: adding or editing leaves only Save and Cancel;
+    ''' browsing offers every action, or only Add and Close while the company has no group.
+    ''' </summary>
+    Private Sub SetToolbarADE(ByVal mode As mDBType)
+        Select Case mode
+            Case mDBType.Add, mDBType.Edit
+                ToolsBarADE(tlbMenubar, mDBType.Search)
+            Case mDBType.NORMAL
+                If ds_Navigation.Tables("navigation").Rows.Count = 0 Then
+                    ToolsBarADE(tlbMenubar, mDBType.Defalt)
+                Else
+                    ToolsBarADE(tlbMenubar, mDBType.DisplayByNo)
+                End If
+            Case Else
+                ToolsBarADE(tlbMenubar, mode)
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' The staff lists (approver combos, the tree's and the copy dialog's names) and the member
+    ''' list's binding. The lists start across companies when the stored setting says so.
+    ''' </summary>
+    Private Sub loadDataSelect()
+        Dim allCompanies As Boolean = False
+        Try
+            allCompanies = TAM_ConfigProgramTime_Row()!ShowAllCompany
+        Catch ex As Exception
+        End Try
+        LoadPerson(allCompanies)
+        gexTree.DropDowns(0).SetDataBinding(ds_Table, "pnt_person")
+        gexLeaveForm.SetDataBinding(ds_DataLoad, "TAM_ApprovecmbShow")
+    End Sub
+
+    ''' <summary>
+    ''' Reloads the active staff, of this company or of all companies, into ds_Table "pnt_person"
+    ''' and the approver and viewer combos.
+    ''' </summary>
+    Private Sub LoadPerson(ByVal allCompanies As Boolean)
+        Dim sql As String = "SELECT PNT_Person.PersonID, PNT_Person.PersonCode, isnull(PNM_Initial.Initial" & Lang & _
+            ",'') + ' ' + isnull(PNT_Person.Fname" & Lang & ",'') + ' ' + isnull(PNT_Person.Lname" & Lang & ",'') AS name, " & _
+            "COM_Company.company_name" & Lang & " AS company" & SqlForm & _
+            " LEFT JOIN COM_Company ON PNT_Person.CompanyID = COM_Company.id_company " & L_Wh
+        If Not allCompanies Then sql &= " AND PNT_Person.CompanyID = ?"
+        Using cn As New connExecute
+            cn.sqlStr = sql & " ORDER BY PNT_Person.PersonCode"
+            cn.cmdConnection()
+            If Not allCompanies Then cn.sqlParameter_Value("@p1", "I", m_CompanyID)
+            If ds_Table.Tables.Contains("pnt_person") Then ds_Table.Tables("pnt_person").Clear()
+            ds_Table.Load(cn.ExecuteReader(), LoadOption.OverwriteChanges, "pnt_person")
+        End Using
+        For Each mcc As Janus.Windows.GridEX.EditControls.MultiColumnCombo In New Janus.Windows.GridEX.EditControls.MultiColumnCombo() { _
+            mcc_PersonID1, mcc_PersonID2, mcc_PersonID3, mcc_PersonID4, mcc_PersonID5, mcc_PersonID6, _
+            mcc_ViewPersonID1, mcc_ViewPersonID2, mcc_ViewPersonID3, mcc_ViewPersonID4, mcc_ViewPersonID5}
+            mcc.SetDataBinding(ds_Table, "pnt_person")
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The toolbar buttons by Tag: 1 Add, 2 Edit, 3 Delete, 4 Save, 5 Cancel, 6 First, 7 Prev,
+    ''' 8 Next, 9 Last, 10 Search, 13 Close.
+    ''' </summary>
+    Private Sub tlbMenubar_ButtonClick(ByVal sender As Object, ByVal e As ToolBarButtonClickEventArgs) Handles tlbMenubar.ButtonClick
+        Select Case CStr(e.Button.Tag)
+            Case "1"
+                If ckEditData_FormTextBox() Then Exit Sub
+                ds_DataLoad.Clear()
+                pos_da.AddNew()
+                SetEnable(True)
+                SetToolbarADE(mDBType.Add)
+                txt_groupcode.Focus()
+            Case "2"
+                SetEnable(True)
+                SetToolbarADE(mDBType.Edit)
+                txt_groupcode.Focus()
+            Case "3"
+                If MessageBox.Show(TMsg(GetGropCode), "Confirm", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
+                    ds_DataLoad.Tables("TAM_Approvegroup").Rows(0).Delete()
+                    chkPos_noEvent = True
+                    If Not SaveData() Then LoadNavigation()
+                    chkPos_noEvent = False
+                    LoadData()
+                    SetToolbarADE(mDBType.NORMAL)
+                End If
+            Case "4"
+                chkPos_noEvent = True
+                Dim failed As Boolean = SaveData()
+                chkPos_noEvent = False
+                If Not failed Then
+                    LoadData()
+                    SetEnable(False)
+                    SetToolbarADE(mDBType.NORMAL)
+                End If
+            Case "5"
+                pos_da.CancelCurrentEdit()
+                ds_DataLoad.RejectChanges()
+                LoadData()
+                SetEnable(False)
+                SetToolbarADE(mDBType.NORMAL)
+            Case "6"
+                pos_na.Position = 0
+            Case "7"
+                pos_na.Position -= 1
+            Case "8"
+                pos_na.Position += 1
+            Case "9"
+                pos_na.Position = pos_na.Count - 1
+            Case "10"
+                frmFind.ShowDialog(Me)
+                If frmFind.m_Result <> "" Then
+                    gexTree.Find(gexTree.RootTable.Columns("groupid"), Janus.Windows.GridEX.ConditionOperator.Equal, frmFind.m_Result, -1, 1)
+                End If
+            Case "13"
+                If Not ckEditData_FormTextBox() Then Close()
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' The status panels are owner-drawn: each shows its text, after its icon if it has one.
+    ''' </summary>
+    Private Sub StatusBar1_DrawItem(ByVal sender As Object, ByVal e As StatusBarDrawItemEventArgs) Handles StatusBar1.DrawItem
+        TextRenderer.DrawText(e.Graphics, e.Panel.Text, e.Font, e.Bounds, Color.Black, TextFormatFlags.VerticalCenter)
+    End Sub
 
 End Class

@@ -52,22 +52,22 @@ Public Class frmCopyTo
         End If
         ' The allowance item appears only for SYLAREL_151 and fenvavex_233, and fenvavex_233
         ' relabels it below.
-        If Sys.TypeCaseProcess = TypeCaseProcess.SYLAREL_151 OrElse Sys.TypeCaseProcess = TypeCaseProcess.fenvavex_233 Then
+        If Sys.TypeCaseProcess = TypeCaseProcess.GFCA_151 OrElse Sys.TypeCaseProcess = TypeCaseProcess.โคเบลโก้_233 Then
 
         Else
             Me.ToolStripMenuItemAllowance.Visible = False
         End If
-        If Sys.TypeCaseProcess = TypeCaseProcess.fenvavex_233 Then
+        If Sys.TypeCaseProcess = TypeCaseProcess.โคเบลโก้_233 Then
             Me.ToolStripMenuItemAllowance.Text = "หนังสือรับรอง"
         End If
-        If Sys.TypeCaseProcess <> TypeCaseProcess.quarovel_อาหาร Then
+        If Sys.TypeCaseProcess <> TypeCaseProcess.ฟูจิ_อาหาร Then
             Me.ToolStripMenuItemIncome.Visible = False
         End If
 
-        If Sys.TypeCaseProcess <> TypeCaseProcess.fenvavex_233 Then
+        If Sys.TypeCaseProcess <> TypeCaseProcess.โคเบลโก้_233 Then
             Me.ToolStripMenuFenlador.Visible = False
         End If
-        If Sys.TypeCaseProcess <> TypeCaseProcess.fendenix_200 Then
+        If Sys.TypeCaseProcess <> TypeCaseProcess.อัลเลโกร_200 Then
             Me.ToolStripMenuAllegro.Visible = False
         End If
     End Sub
@@ -274,7 +274,7 @@ Public Class frmCopyTo
 
                 ' Every listed column must exist in both tables. VelnoRio_51 copies without
                 ' personid6.
-                If Sys.TypeCaseProcess = TypeCaseProcess.VelnoRio_51 Then
+                If Sys.TypeCaseProcess = TypeCaseProcess.F_and_N_51 Then
                     sSel = "INSERT INTO " & xT_To & " (groupcode,personid1,personid2,personid3,remark,companyid,personid4,personid5 ) "
                     sSel = sSel & " SELECT groupcode,personid1,personid2,personid3,remark,companyid,personid4,personid5 "
                 Else
