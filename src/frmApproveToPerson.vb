@@ -186,9 +186,11 @@ Partial Public Class frmApproveToPerson
 
     ''' <summary>
     ''' The toolbar buttons by Tag: 1 Add, 2 Edit, 3 Delete, 4 Save, 5 Cancel, 6 First, 7 Prev,
-    ''' 8 Next, 9 Last, 10 Search, 13 Close.
+    ''' 8 Next, 9 Last, 10 Search, 13 Close. The toolbar takes no focus, so the field being edited
+    ''' is validated first to hand its value to its binding.
     ''' </summary>
     Private Sub tlbMenubar_ButtonClick(ByVal sender As Object, ByVal e As ToolBarButtonClickEventArgs) Handles tlbMenubar.ButtonClick
+        Validate()
         Select Case CStr(e.Button.Tag)
             Case "1"
                 If ckEditData_FormTextBox() Then Exit Sub

@@ -465,10 +465,6 @@ Namespace Janus.Windows.GridEX.EditControls
         Public Property ImageVerticalAlignment As ImageVerticalAlignment
         Public ReadOnly Property DropDownList As New GridEXTable
 
-        Public Sub New()
-            BindingContext = New BindingContext
-        End Sub
-
         Public Property DesignTimeLayout As GridEXLayout
             Get
                 Return Nothing
@@ -508,18 +504,17 @@ Namespace Janus.Windows.GridEX.EditControls
             _member = member
             Dim set_ As DataSet = TryCast(ds, DataSet)
             If set_ Is Nothing OrElse member Is Nothing OrElse Not set_.Tables.Contains(member) Then Return
-            MyBase.DataSource = set_.Tables(member)
+            ' A view of its own, so that combos over one table do not move together.
+            MyBase.DataSource = New DataView(set_.Tables(member))
             Value = keep
         End Sub
 
         ''' <summary>
-        ''' The value member of the chosen row, or of the row whose display text is typed; Nothing
-        ''' when there is none.
+        ''' The value member of the row whose display text is shown; Nothing when there is none.
         ''' </summary>
         Public Property Value As Object
             Get
-                Dim i As Integer = SelectedIndex
-                If i < 0 AndAlso Text <> "" Then i = FindStringExact(Text)
+                Dim i As Integer = If(Text = "", -1, FindStringExact(Text))
                 If i < 0 Then Return Nothing
                 Return FilterItemOnProperty(Items(i), ValueMember)
             End Get
@@ -535,8 +530,8 @@ Namespace Janus.Windows.GridEX.EditControls
             End Set
         End Property
 
-        Protected Overrides Sub OnSelectedIndexChanged(e As EventArgs)
-            MyBase.OnSelectedIndexChanged(e)
+        Protected Overrides Sub OnTextChanged(e As EventArgs)
+            MyBase.OnTextChanged(e)
             RaiseEvent ValueChanged(Me, e)
         End Sub
 
