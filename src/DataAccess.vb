@@ -139,9 +139,14 @@ Public Class Mydata
     End Sub
 
     ''' <summary>
-    ''' Fills the named table, or refills it when it is already in the DataSet.
+    ''' Fills the named table, or refills it when it is already in the DataSet; with no query the
+    ''' table is left empty.
     ''' </summary>
     Public Function GetDataset(ByVal ds As DataSet, ByVal sql As String, ByVal tableName As String) As DataSet
+        If sql.Trim = "" Then
+            If ds.Tables.Contains(tableName) Then ds.Tables(tableName).Clear() Else ds.Tables.Add(tableName)
+            Return ds
+        End If
         Using conn As DbConnection = connExecute.NewConnection()
             Dim da As DbDataAdapter = connExecute.Factory.CreateDataAdapter
             da.SelectCommand = conn.CreateCommand

@@ -209,7 +209,7 @@ Public Class FrmSearchApprove
                         ElseIf m_OtLeave = "trainning" Then
                             sql = sql & " from TAM_ApproveTrainningCmb left outer join TAM_ApproveTrainningGroup  as a on TAM_ApproveTrainningCmb.groupid = a.groupid left outer join pnt_person on TAM_ApproveTrainningCmb.cmbid = pnt_person.personid left outer join PNM_Initial on pnt_person.initialid = PNM_Initial.initialid "
                         ElseIf m_OtLeave = "welfare" Then
-                            sql = sql & " from TAM_ApproveWalfareCmb left outer join TAM_ApproveWalfareGroup  as a on TAM_ApproveWalfareCmb.groupid = a.groupid left outer join pnt_person on TAM_ApproveWalfareCmb.cmbid = pnt_person.personid left outer join PNM_Initial on pnt_person.initialid = PNM_Initial.initialid "
+                            sql = sql & " from TAM_ApproveWelfareCmb left outer join TAM_ApproveWelfareGroup  as a on TAM_ApproveWelfareCmb.groupid = a.groupid left outer join pnt_person on TAM_ApproveWelfareCmb.cmbid = pnt_person.personid left outer join PNM_Initial on pnt_person.initialid = PNM_Initial.initialid "
                         ElseIf m_OtLeave = "allowance" Then
                             sql = sql & " from TAM_ApproveAllowanceCmb left outer join TAM_ApproveAllowanceGroup  as a on TAM_ApproveAllowanceCmb.groupid = a.groupid left outer join pnt_person on TAM_ApproveAllowanceCmb.cmbid = pnt_person.personid left outer join PNM_Initial on pnt_person.initialid = PNM_Initial.initialid "
                         ElseIf m_OtLeave = "allegro" Then
@@ -278,7 +278,7 @@ Public Class FrmSearchApprove
                             & " left join pnt_person as p3 on a.personid3 = p3.PersonID" _
                              & " left join pnt_person as p4 on a.personid4 = p4.PersonID" _
                                 & " left join pnt_person as p5 on a.personid5 = p5.PersonID" _
-                                & " left join pnt_person as p6 on a.personid5 = p6.PersonID "
+                                & " left join pnt_person as p6 on a.personid6 = p6.PersonID "
             ' The where clause goes last because the group code and approver conditions refer to
             ' p1 to p6, which exist only after the joins added just above. The company filter
             ' follows the match condition with "and".

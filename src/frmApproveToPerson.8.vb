@@ -455,9 +455,9 @@ Partial Class frmApproveToPerson
         ElseIf m_OtLeave = "ot" Then
             frmCopy.ToolStripMenuItemOt.Enabled = False
         ElseIf m_OtLeave = "welfare" Then
-            frmCopy.ToolStripMenuItemOt.Enabled = False
+            frmCopy.ToolStripMenuItemWelfare.Enabled = False
         ElseIf m_OtLeave = "allowance" Then
-            frmCopy.ToolStripMenuItemOt.Enabled = False
+            frmCopy.ToolStripMenuItemAllowance.Enabled = False
         ElseIf m_OtLeave = "trainning" Then
             frmCopy.ToolStripMenuItemTranning.Enabled = False
         ElseIf m_OtLeave = "allegro" Then

@@ -196,10 +196,11 @@ Namespace Janus.Windows.GridEX
 
         Public Property IsChecked As Boolean
             Get
-                Return _grid.CheckCell(Position) IsNot Nothing AndAlso CBool(If(_grid.CheckCell(Position).Value, False))
+                Return DataRow IsNot Nothing AndAlso _grid.Checked.Contains(CType(DataRow, DataRowView).Row)
             End Get
             Set(value As Boolean)
-                _grid.CheckCell(Position).Value = value
+                If value Then _grid.Checked.Add(CType(DataRow, DataRowView).Row) Else _grid.Checked.Remove(CType(DataRow, DataRowView).Row)
+                _grid.Invalidate()
             End Set
         End Property
     End Class
@@ -396,13 +397,20 @@ Namespace Janus.Windows.GridEX
             Return False
         End Function
 
-        Friend Function CheckCell(position As Integer) As DataGridViewCell
-            If Not _layout.Checkbox OrElse position < 0 OrElse position >= Rows.Count Then Return Nothing
-            Return Rows(position).Cells(CheckName)
-        End Function
+        ''' <summary>
+        ''' The ticked rows; the check box column shows them.
+        ''' </summary>
+        Friend ReadOnly Checked As New HashSet(Of DataRow)
+
+        Protected Overrides Sub OnCellValueChanged(e As DataGridViewCellEventArgs)
+            MyBase.OnCellValueChanged(e)
+            If e.RowIndex < 0 OrElse Columns(e.ColumnIndex).Name <> CheckName Then Return
+            Dim row As DataRow = CType(Rows(e.RowIndex).DataBoundItem, DataRowView).Row
+            If CBool(If(Rows(e.RowIndex).Cells(CheckName).Value, False)) Then Checked.Add(row) Else Checked.Remove(row)
+        End Sub
 
         Public Function GetCheckedRows() As GridEXRow()
-            Return Enumerable.Range(0, Rows.Count).Select(Function(i) New GridEXRow(Me, i)) _
+            Return Enumerable.Range(0, RowCount).Select(Function(i) New GridEXRow(Me, i)) _
                 .Where(Function(r) r.IsChecked).ToArray
         End Function
 
@@ -428,6 +436,10 @@ Namespace Janus.Windows.GridEX
 
         Protected Overrides Sub OnCellFormatting(e As DataGridViewCellFormattingEventArgs)
             MyBase.OnCellFormatting(e)
+            If Columns(e.ColumnIndex).Name = CheckName Then
+                e.Value = Checked.Contains(CType(Rows(e.RowIndex).DataBoundItem, DataRowView).Row)
+                Return
+            End If
             Dim c As GridEXColumn = RootTable.Columns(Columns(e.ColumnIndex).Name)
             If c IsNot Nothing AndAlso c.DropDown IsNot Nothing Then
                 e.Value = c.DropDown.Lookup(e.Value)

@@ -10,10 +10,12 @@ Imports System.Threading
 Public Module Ui
     Public ReadOnly Messages As New List(Of String)
     Private ReadOnly Answers As New Queue(Of DialogResult)
-    Private ReadOnly Pending As New List(Of Func(Of Form, Boolean))
+    Private ReadOnly Pending As New List(Of KeyValuePair(Of Type, Action(Of Form)))
+    Private _failure As Exception
     Private ReadOnly Work As New Concurrent.BlockingCollection(Of Action)
     Private _thread As Thread
-    Private _timer As Windows.Forms.Timer
+    Private _pump As Control
+    Private _queued As Integer
     Private _template As String
 
     Public Sub Run(body As Action)
@@ -32,6 +34,7 @@ Public Module Ui
                      Try
                          Prepare()
                          body()
+                         If _failure IsNot Nothing Then Throw _failure
                      Catch ex As Exception
                          err = ex
                      Finally
@@ -49,10 +52,17 @@ Public Module Ui
         Messages.Clear()
         Answers.Clear()
         Pending.Clear()
-        If _timer Is Nothing Then
-            _timer = New Windows.Forms.Timer With {.Interval = 40}
-            AddHandler _timer.Tick, AddressOf Tick
-            _timer.Start()
+        _failure = Nothing
+        If _pump Is Nothing Then
+            _pump = New Control
+            _pump.CreateControl()
+            Dim poller As New Thread(Sub()
+                                         Do
+                                             Thread.Sleep(40)
+                                             If Interlocked.Exchange(_queued, 1) = 0 Then _pump.BeginInvoke(New Action(AddressOf Tick))
+                                         Loop
+                                     End Sub) With {.IsBackground = True}
+            poller.Start()
         End If
         Dim dir As String = Path.Combine(Path.GetTempPath, "approveform-tests")
         Directory.CreateDirectory(dir)
@@ -84,14 +94,12 @@ Public Module Ui
     ''' The next form of type T that shows is handed to the action.
     ''' </summary>
     Public Sub WhenShown(Of T As Form)(act As Action(Of T))
-        Pending.Add(Function(f As Form)
-                        If Not TypeOf f Is T Then Return False
-                        act(CType(f, T))
-                        Return True
-                    End Function)
+        Pending.Add(New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) act(CType(f, T))))
     End Sub
 
-    Private Sub Tick(sender As Object, e As EventArgs)
+    ' Posted from another thread, so it also runs inside the modal loops that an action opens.
+    Private Sub Tick()
+        _queued = 0
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
             If Not f.Visible OrElse f.IsDisposed Then Continue For
             If f.GetType.Name = "MessageBoxForm" Then
@@ -100,11 +108,15 @@ Public Module Ui
                 f.DialogResult = If(Answers.Count > 0, Answers.Dequeue, DialogResult.OK)
                 Continue For
             End If
-            For Each p As Func(Of Form, Boolean) In Pending.ToList
-                Pending.Remove(p)
-                If p(f) Then Exit For
-                Pending.Add(p)
-            Next
+            Dim p = Pending.FirstOrDefault(Function(x) x.Key.IsInstanceOfType(f))
+            If p.Value Is Nothing Then Continue For
+            Pending.Remove(p)
+            Try
+                p.Value.Invoke(f)
+            Catch ex As Exception
+                _failure = ex
+                f.Close()
+            End Try
         Next
     End Sub
 
