@@ -292,4 +292,18 @@ Public Class ScreenTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub SampleLinkLooksBesideTheProgram()
+        Ui.Run(Sub()
+                   ' The sample ships beside the program; the test runner's folder has none.
+                   Assert.True(IO.File.Exists(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ImportFormat", "ImportApproveLeaveSample.xls")))
+                   Dim f = Ui.Open("m_OtLeave=leave")
+                   Ui.Toolbar(f, "2")
+                   GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+                       .Invoke(f.LinkLabel1, {New LinkLabelLinkClickedEventArgs(f.LinkLabel1.Links(0))})
+                   Ui.Pump()
+                   Assert.Equal({"หาไฟล์ ไม่พบ : " & IO.Path.Combine(Application.StartupPath, "ImportFormat", "ImportApproveLeaveSample.xls")}, Ui.Messages.ToArray)
+               End Sub)
+    End Sub
+
 End Class
