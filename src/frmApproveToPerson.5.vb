@@ -47,7 +47,10 @@ Partial Public Class frmApproveToPerson
                     ' When chkPos_noEvent is set, the save prompt is skipped but LoadData still
                     ' runs.
                     If chkPos_noEvent = False Then
+                        ' As around the toolbar's Save: the save moves the tree itself.
+                        chkPos_noEvent = True
                         ckEditData_FormTextBox()
+                        chkPos_noEvent = False
                     End If
                     LoadData()
                 End If

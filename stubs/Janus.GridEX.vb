@@ -453,6 +453,18 @@ Namespace Janus.Windows.GridEX
             End If
         End Sub
 
+        ''' <summary>
+        ''' A click on another row moves the manager, and the program may then ask, save, reload the
+        ''' list and move the grid itself. DataGridView's own handling of that click then meets rows
+        ''' it no longer has; the grid stays where the program put it.
+        ''' </summary>
+        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            Try
+                MyBase.OnMouseDown(e)
+            Catch ex As ArgumentOutOfRangeException
+            End Try
+        End Sub
+
         Protected Overrides Sub OnDataError(displayErrorDialogIfNoHandler As Boolean, e As DataGridViewDataErrorEventArgs)
             e.ThrowException = False
         End Sub
@@ -508,7 +520,8 @@ Namespace Janus.Windows.GridEX.EditControls
         End Property
 
         ''' <summary>
-        ''' Lists the rows of the DataSet's table; the value shown before stays when it is in the list.
+        ''' Lists the rows of the DataSet's table as they are now; the value shown before stays when
+        ''' it is in the list. Refilling the table changes the list at the next SetDataBinding only.
         ''' </summary>
         Public Sub SetDataBinding(ds As Object, member As String)
             Dim keep As Object = Value
@@ -516,8 +529,8 @@ Namespace Janus.Windows.GridEX.EditControls
             _member = member
             Dim set_ As DataSet = TryCast(ds, DataSet)
             If set_ Is Nothing OrElse member Is Nothing OrElse Not set_.Tables.Contains(member) Then Return
-            ' A view of its own, so that combos over one table do not move together.
-            MyBase.DataSource = New DataView(set_.Tables(member))
+            ' A copy of its own, so that combos over one table do not move together.
+            MyBase.DataSource = set_.Tables(member).Copy()
             Value = keep
         End Sub
 

@@ -62,6 +62,24 @@ Public Class ScreenTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub YesToSaveFirstOnAClickedGroupSavesOnceAndKeepsRunning()
+        Ui.Run(Sub()
+                   Dim f = Ui.Open("m_OtLeave=ot")
+                   Ui.Toolbar(f, "2")
+                   Ui.Type(f.txt_remark, "changed")
+                   Ui.Answer(DialogResult.Yes)
+                   Dim cell = f.gexTree.GetCellDisplayRectangle(0, 1, False)
+                   GetType(DataGridView).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+                       .Invoke(f.gexTree, {New MouseEventArgs(MouseButtons.Left, 1, cell.X + 5, cell.Y + 5, 0)})
+                   Ui.Pump()
+                   Assert.Equal({Msg().คุณต้องการที่จะบันทึกการแก้ไขข้อมูลใช่หรือไม่, "บันทึกเสร็จเรียบร้อย"}, Ui.Messages.ToArray)
+                   Assert.Equal("changed", Ui.Scalar("select remark from TAM_ApproveGroup where groupcode='OT-A'"))
+                   Assert.Equal(1L, CLng(Ui.Scalar("select count(*) from TAM_ApproveGroup_LOG")))
+                   Assert.Equal(CType(f.gexTree.GetRow.DataRow, DataRowView)("groupcode"), f.txt_groupcode.Text)
+               End Sub)
+    End Sub
+
     Private Shared Function Msg() As Msg
         Return New Msg
     End Function
@@ -201,6 +219,21 @@ Public Class ScreenTests
                    Assert.Equal(101L, CLng(Ui.Scalar("select personid3 from TAM_ApproveGroup where groupcode='OT-A'")))
                    Assert.True(CBool(Ui.Scalar("select ShowAllCompany from TAM_ConfigProgramTime")))
                    Assert.True(CBool(Ui.Scalar("select ckCrossCompany from TAM_ApproveGroup_LOG")))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AcrossCompaniesBoxReloadsTheListsAndKeepsTheApprovers()
+        Ui.Run(Sub()
+                   Dim f = Ui.Open("m_OtLeave=ot")
+                   Ui.Toolbar(f, "2")
+                   f.CheckBox2.Checked = True
+                   Assert.True(f.mcc_PersonID6.FindStringExact("E101") >= 0)
+                   f.CheckBox2.Checked = False
+                   Assert.True(f.mcc_PersonID6.FindStringExact("E101") < 0)
+                   Assert.Equal({"E001", "E002", "", ""}, {f.mcc_PersonID1.Text, f.mcc_PersonID2.Text, f.mcc_PersonID3.Text, f.mcc_ViewPersonID1.Text})
+                   Ui.Toolbar(f, "4")
+                   Assert.Equal("1 2 ", Ui.Scalar("select personid1 || ' ' || personid2 || ' ' || ifnull(personid3, '') from TAM_ApproveGroup where groupcode='OT-A'"))
                End Sub)
     End Sub
 
