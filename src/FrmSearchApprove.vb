@@ -317,9 +317,9 @@ Public Class FrmSearchApprove
     Private Sub gexfind_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles gexfind.DoubleClick
         Dim h As Janus.Windows.GridEX.GridArea = Me.gexfind.HitTest()
         If h = Janus.Windows.GridEX.GridArea.Cell Or h = Janus.Windows.GridEX.GridArea.IncrementalSearch Or h = Janus.Windows.GridEX.GridArea.Records Or h = Janus.Windows.GridEX.GridArea.Scroll Or h = Janus.Windows.GridEX.GridArea.Totals Then
-            ' Hide rather than Close keeps the form alive so the caller can still read m_Result.
-            ' Double-clicks on headers and other non-data areas are ignored.
-            Me.Hide()
+            ' The result ends ShowDialog and hides the form, which stays alive so the caller can
+            ' still read m_Result. Double-clicks on headers and other non-data areas are ignored.
+            Me.DialogResult = DialogResult.OK
 
         End If
     End Sub

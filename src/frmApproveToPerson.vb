@@ -236,8 +236,10 @@ Partial Public Class frmApproveToPerson
             Case "9"
                 pos_na.Position = pos_na.Count - 1
             Case "10"
-                frmFind.ShowDialog(Me)
-                If frmFind.m_Result <> "" Then
+                ' Only a chosen result (a double-click) moves the tree; m_Result keeps the last one.
+                ' Mono keeps the last DialogResult into the next ShowDialog.
+                frmFind.DialogResult = DialogResult.None
+                If frmFind.ShowDialog(Me) = DialogResult.OK AndAlso frmFind.m_Result <> "" Then
                     gexTree.Find(gexTree.RootTable.Columns("groupid"), Janus.Windows.GridEX.ConditionOperator.Equal, frmFind.m_Result, -1, 1)
                 End If
             Case "13"

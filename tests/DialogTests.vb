@@ -34,7 +34,7 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub DoubleClickedSearchResultMovesTheTree()
+    Public Sub ChosenSearchResultMovesTheTreeAndTheScreenWorksOn()
         Ui.Run(Sub()
                    Dim f = Ui.Open("m_OtLeave=ot")
                    Ui.WhenShown(Of FrmSearchApprove)(Sub(d)
@@ -47,6 +47,11 @@ Public Class DialogTests
                                                      End Sub)
                    Ui.Toolbar(f, "10")
                    Assert.Equal("OT-U", f.txt_groupcode.Text)
+                   Assert.True(f.Enabled)
+                   Ui.Toolbar(f, "6")
+                   Ui.WhenShown(Of FrmSearchApprove)(Sub(d) d.Close())
+                   Ui.Toolbar(f, "10")
+                   Assert.Equal("OT-A", f.txt_groupcode.Text)
                End Sub)
     End Sub
 
