@@ -151,6 +151,8 @@ Partial Public Class frmApproveToPerson
                 ' Appending "" turns a null column into an empty string, so a group with no
                 ' pattern takes the Exit Sub below instead of failing.
                 sSplit = ds_DataLoad.Tables("TAM_Approvegroup").Rows(0)("pmkapprovepattern") & ""
+                ' Under Mono the bound box keeps the previous group's value on a null.
+                If IsDBNull(ds_DataLoad.Tables("TAM_Approvegroup").Rows(0)(ComboBox1.Tag)) Then ComboBox1.SelectedIndex = -1
                 ' This block is the last step of LoadData, so leaving here skips nothing else. The
                 ' six boxes stay blank.
                 If sSplit = "" Then Exit Sub

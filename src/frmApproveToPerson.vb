@@ -196,6 +196,11 @@ Partial Public Class frmApproveToPerson
                 If ckEditData_FormTextBox() Then Exit Sub
                 ds_DataLoad.Clear()
                 pos_da.AddNew()
+                ' A new group starts with no PMK steps and no Sunday approver.
+                For Each t As TextBox In {txtPMK1, txtPMK2, txtPMK3, txtPMK4, txtPMK5, txtPMK6}
+                    t.Text = ""
+                Next
+                ComboBox1.SelectedIndex = -1
                 SetEnable(True)
                 SetToolbarADE(mDBType.Add)
                 txt_groupcode.Focus()

@@ -271,6 +271,29 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
+    Public Sub PmkStepsAndSundayValueAreNotCarriedToAnotherGroup()
+        Ui.Run(Sub()
+                   Ui.Scalar("update TAM_ApproveLeaveGroup set pmkapprovepattern='1,2', JALTELIXApproveCaseLeaveSunday=2 where groupid=1")
+                   Dim f = Ui.Open("m_OtLeave=leave", "TypeCaseProcess=PMK_30")
+                   Assert.Equal("2", f.ComboBox1.Text)
+                   Ui.Toolbar(f, "8")
+                   Assert.Equal({"LV-B", ""}, {f.txt_groupcode.Text, f.ComboBox1.Text})
+                   Ui.Toolbar(f, "9")
+                   Ui.Toolbar(f, "7")
+                   Ui.Toolbar(f, "2")
+                   Ui.Type(f.txtPMK1, "1")
+                   Ui.Type(f.txtPMK2, "2")
+                   Ui.Toolbar(f, "4")
+                   Assert.Equal({"โปรดเลือกข้อมูลให้ถูกต้อง : กรุณาใส่ข้อมูลผู้อนุมัติ กรณีลาติดกับวันอาทิตย์"}, Ui.Messages.ToArray)
+                   Assert.True(IsDBNull(Ui.Scalar("select JALTELIXApproveCaseLeaveSunday from TAM_ApproveLeaveGroup where groupid=2")))
+                   Ui.Toolbar(f, "5")
+                   Ui.Toolbar(f, "6")
+                   Ui.Toolbar(f, "1")
+                   Assert.Equal({"", "", ""}, {f.txtPMK1.Text, f.txtPMK2.Text, f.ComboBox1.Text})
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub PmkStepRulesRefuseWrongPatterns()
         Ui.Run(Sub()
                    Dim f = Ui.Open("m_OtLeave=leave", "TypeCaseProcess=PMK_30")
