@@ -35,8 +35,9 @@ Partial Class frmApproveToPerson
             lbl_personid3.Visible = False
             mcc_PersonID3.Visible = False
 
-            lbl_remark.Location = New Point(8, 55)
-            txt_remark.Location = New Point(112, 55)
+            ' The remark takes the row of the second approver, wherever the form's scaling put it.
+            lbl_remark.Location = lbl_personid2.Location
+            txt_remark.Location = mcc_PersonID2.Location
 
             ' Hiding the second and third approver rows frees a 48-pixel band. Every control below
             ' it moves up by 48, and Panel2 shrinks by the same 48 so no gap is left. Change all

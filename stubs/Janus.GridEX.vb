@@ -346,7 +346,8 @@ Namespace Janus.Windows.GridEX
                 Columns.Clear()
                 RootTable.Columns.Clear()
                 If _layout.Checkbox Then
-                    Columns.Add(New DataGridViewCheckBoxColumn With {.Name = CheckName, .HeaderText = "", .Width = 24})
+                    Columns.Add(New DataGridViewCheckBoxColumn With {.Name = CheckName, .HeaderText = "", .Width = 24, _
+                        .CellTemplate = New CheckCell, .ReadOnly = True})
                 End If
                 For Each c As GridEXColumn In _layout.Columns
                     c.GridColumn = New DataGridViewTextBoxColumn With {.Name = c.Key, .DataPropertyName = c.DataMember, _
@@ -398,16 +399,44 @@ Namespace Janus.Windows.GridEX
         End Function
 
         ''' <summary>
-        ''' The ticked rows; the check box column shows them.
+        ''' The ticked rows; the check box column shows them, and a click in a box's cell ticks its
+        ''' row at once, whatever takes the focus next.
         ''' </summary>
         Friend ReadOnly Checked As New HashSet(Of DataRow)
 
-        Protected Overrides Sub OnCellValueChanged(e As DataGridViewCellEventArgs)
-            MyBase.OnCellValueChanged(e)
+        Protected Overrides Sub OnCellClick(e As DataGridViewCellEventArgs)
+            MyBase.OnCellClick(e)
             If e.RowIndex < 0 OrElse Columns(e.ColumnIndex).Name <> CheckName Then Return
-            Dim row As DataRow = CType(Rows(e.RowIndex).DataBoundItem, DataRowView).Row
-            If CBool(If(Rows(e.RowIndex).Cells(CheckName).Value, False)) Then Checked.Add(row) Else Checked.Remove(row)
+            Dim cell As DataGridViewCell = Rows(e.RowIndex).Cells(e.ColumnIndex)
+            cell.Value = Not CBool(cell.Value)
         End Sub
+
+        ''' <summary>
+        ''' A check box cell whose value is whether its row is ticked.
+        ''' </summary>
+        Private Class CheckCell
+            Inherits DataGridViewCheckBoxCell
+
+            Private Function Row(rowIndex As Integer) As DataRow
+                Dim grid As DataGridView = DataGridView
+                If grid Is Nothing OrElse rowIndex < 0 OrElse rowIndex >= grid.Rows.Count Then Return Nothing
+                Dim view As DataRowView = TryCast(grid.Rows(rowIndex).DataBoundItem, DataRowView)
+                Return If(view Is Nothing, Nothing, view.Row)
+            End Function
+
+            Protected Overrides Function GetValue(rowIndex As Integer) As Object
+                Dim r As DataRow = Row(rowIndex)
+                Return r IsNot Nothing AndAlso CType(DataGridView, GridEX).Checked.Contains(r)
+            End Function
+
+            Protected Overrides Function SetValue(rowIndex As Integer, value As Object) As Boolean
+                Dim r As DataRow = Row(rowIndex)
+                If r Is Nothing Then Return False
+                If CBool(If(value, False)) Then CType(DataGridView, GridEX).Checked.Add(r) Else CType(DataGridView, GridEX).Checked.Remove(r)
+                DataGridView.InvalidateCell(ColumnIndex, rowIndex)
+                Return True
+            End Function
+        End Class
 
         Public Function GetCheckedRows() As GridEXRow()
             Return Enumerable.Range(0, RowCount).Select(Function(i) New GridEXRow(Me, i)) _
@@ -429,17 +458,8 @@ Namespace Janus.Windows.GridEX
             End Select
         End Function
 
-        Protected Overrides Sub OnCurrentCellDirtyStateChanged(e As EventArgs)
-            MyBase.OnCurrentCellDirtyStateChanged(e)
-            If IsCurrentCellDirty Then CommitEdit(DataGridViewDataErrorContexts.Commit)
-        End Sub
-
         Protected Overrides Sub OnCellFormatting(e As DataGridViewCellFormattingEventArgs)
             MyBase.OnCellFormatting(e)
-            If Columns(e.ColumnIndex).Name = CheckName Then
-                e.Value = Checked.Contains(CType(Rows(e.RowIndex).DataBoundItem, DataRowView).Row)
-                Return
-            End If
             Dim c As GridEXColumn = RootTable.Columns(Columns(e.ColumnIndex).Name)
             If c IsNot Nothing AndAlso c.DropDown IsNot Nothing Then
                 e.Value = c.DropDown.Lookup(e.Value)

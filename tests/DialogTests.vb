@@ -77,6 +77,36 @@ Public Class DialogTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Clicks the check box of a row as a user would.
+    ''' </summary>
+    Private Shared Sub ClickBox(grid As Janus.Windows.GridEX.GridEX, row As Integer)
+        Dim cell = grid.GetCellDisplayRectangle(0, row, False)
+        Dim args As New MouseEventArgs(MouseButtons.Left, 1, cell.X + cell.Width \ 2, cell.Y + cell.Height \ 2, 0)
+        For Each name As String In {"OnMouseDown", "OnMouseUp"}
+            GetType(DataGridView).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {args})
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub CopyToCopiesExactlyTheGroupsWhoseBoxesShowTicked()
+        Ui.Run(Sub()
+                   Dim f = Ui.Open("m_OtLeave=ot")
+                   Ui.Toolbar(f, "2")
+                   Ui.WhenShown(Of frmCopyTo)(Sub(d)
+                                                  Dim shown = Function() d.gexTree.Rows.Cast(Of DataGridViewRow).Select(Function(r) CBool(r.Cells("__check").FormattedValue)).ToArray
+                                                  Assert.Equal({True, False, False}, shown())
+                                                  ClickBox(d.gexTree, 0)
+                                                  ClickBox(d.gexTree, 2)
+                                                  Assert.Equal({False, False, True}, shown())
+                                                  d.ToolStripMenuItemLeave.PerformClick()
+                                                  d.Close()
+                                              End Sub)
+                   f.Button1.PerformClick()
+                   Assert.Equal("OT-U", Ui.Scalar("select ifnull(group_concat(groupcode), '') from TAM_ApproveLeaveGroup where groupcode like 'OT-%'"))
+               End Sub)
+    End Sub
+
     Private Shared Function Search(kind As Integer, text As String, Optional exact As Boolean = False, Optional otLeave As String = "ot") As String()
         Dim d As New FrmSearchApprove(1)
         d.m_OtLeave = otLeave
