@@ -321,6 +321,7 @@ Public Class ScreenTests
                    Assert.Equal("Approve 1", f.lbl_personid1.Text)
                    Assert.Equal("Add", f.tlbMenubar.Buttons(0).Text)
                    Assert.Equal("Person code", f.mcc_PersonID1.DropDownList.Columns(0).Caption)
+                   Assert.Equal({"Approve code", "Approve 1", "Code", "Name"}, {f.gexTree.Columns("groupcode").HeaderText, f.gexTree.Columns("personid1").HeaderText, f.gexLeaveForm.Columns("code").HeaderText, f.gexLeaveForm.Columns("name").HeaderText})
                    Dim lost = Application.OpenForms.OfType(Of frmShowLostApprovePerson).Single
                    Assert.StartsWith("Go to item : OT-B employee code : E009", lost.FlowLayoutPanel1.Controls(0).Text)
                End Sub)
