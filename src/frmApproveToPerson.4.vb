@@ -343,7 +343,7 @@ Partial Public Class frmApproveToPerson
                             cn.parameter("@p8", mcc_PersonID5.Value)
                             cn.parameter("@p9", mcc_PersonID6.Value)
                             ' Without viewer columns the key is the tenth value. In the allegro
-                            ' module it moves to @p15 and in the jalronia_283 OT case to @p12,
+                            ' module it moves to @p15 and in the คิมเบอร์ลี่ย์_คล๊าค_ประเทศไทยจำกัด_283 OT case to @p12,
                             ' after the viewers, so the statement for those modules must list the
                             ' viewers before the key.
                             cn.parameter("@p10", groupid)
@@ -419,7 +419,7 @@ Partial Public Class frmApproveToPerson
 
 
                     If Sys.TypeCaseProcess = TypeCaseProcess.โคเบลโก้_233 Then
-                        ' For fenvavex_233 the notsendmail flag exists only for OT, leave and time
+                        ' For โคเบลโก้_233 the notsendmail flag exists only for OT, leave and time
                         ' in/out. Other modules never reach the update, so a table without the
                         ' column is never touched.
                         If m_OtLeave = "ot" OrElse m_OtLeave = "leave" OrElse m_OtLeave = "timeinout" Then

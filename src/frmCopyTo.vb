@@ -50,7 +50,7 @@ Public Class frmCopyTo
         If Sys.Lang = "E" Then
             TMsg.SetCtrl(Me, ToolStripSplitButton1)
         End If
-        ' The allowance item appears only for SYLAREL_151 and fenvavex_233, and fenvavex_233
+        ' The allowance item appears only for GFCA_151 and โคเบลโก้_233, and โคเบลโก้_233
         ' relabels it below.
         If Sys.TypeCaseProcess = TypeCaseProcess.GFCA_151 OrElse Sys.TypeCaseProcess = TypeCaseProcess.โคเบลโก้_233 Then
 
@@ -272,7 +272,7 @@ Public Class frmCopyTo
             For i = 0 To xId.Length - 1
 
 
-                ' Every listed column must exist in both tables. VelnoRio_51 copies without
+                ' Every listed column must exist in both tables. F_and_N_51 copies without
                 ' personid6.
                 If Sys.TypeCaseProcess = TypeCaseProcess.F_and_N_51 Then
                     sSel = "INSERT INTO " & xT_To & " (groupcode,personid1,personid2,personid3,remark,companyid,personid4,personid5 ) "
