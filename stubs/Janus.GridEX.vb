@@ -432,7 +432,8 @@ Namespace Janus.Windows.GridEX
             Protected Overrides Function SetValue(rowIndex As Integer, value As Object) As Boolean
                 Dim r As DataRow = Row(rowIndex)
                 If r Is Nothing Then Return False
-                If CBool(If(value, False)) Then CType(DataGridView, GridEX).Checked.Add(r) Else CType(DataGridView, GridEX).Checked.Remove(r)
+                Dim ticked As HashSet(Of DataRow) = CType(DataGridView, GridEX).Checked
+                If CBool(If(value, False)) Then ticked.Add(r) Else ticked.Remove(r)
                 DataGridView.InvalidateCell(ColumnIndex, rowIndex)
                 Return True
             End Function
