@@ -77,17 +77,6 @@ Public Class DialogTests
                End Sub)
     End Sub
 
-    ''' <summary>
-    ''' Clicks the check box of a row as a user would.
-    ''' </summary>
-    Private Shared Sub ClickBox(grid As Janus.Windows.GridEX.GridEX, row As Integer)
-        Dim cell = grid.GetCellDisplayRectangle(0, row, False)
-        Dim args As New MouseEventArgs(MouseButtons.Left, 1, cell.X + cell.Width \ 2, cell.Y + cell.Height \ 2, 0)
-        For Each name As String In {"OnMouseDown", "OnMouseUp"}
-            GetType(DataGridView).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {args})
-        Next
-    End Sub
-
     <Fact>
     Public Sub CopyToCopiesExactlyTheGroupsWhoseBoxesShowTicked()
         Ui.Run(Sub()
@@ -96,8 +85,8 @@ Public Class DialogTests
                    Ui.WhenShown(Of frmCopyTo)(Sub(d)
                                                   Dim shown = Function() d.gexTree.Rows.Cast(Of DataGridViewRow).Select(Function(r) CBool(r.Cells("__check").FormattedValue)).ToArray
                                                   Assert.Equal({True, False, False}, shown())
-                                                  ClickBox(d.gexTree, 0)
-                                                  ClickBox(d.gexTree, 2)
+                                                  Ui.Click(d.gexTree, 0, 0)
+                                                  Ui.Click(d.gexTree, 0, 2)
                                                   Assert.Equal({False, False, True}, shown())
                                                   d.ToolStripMenuItemLeave.PerformClick()
                                                   d.Close()

@@ -69,10 +69,7 @@ Public Class ScreenTests
                    Ui.Toolbar(f, "2")
                    Ui.Type(f.txt_remark, "changed")
                    Ui.Answer(DialogResult.Yes)
-                   Dim cell = f.gexTree.GetCellDisplayRectangle(0, 1, False)
-                   GetType(DataGridView).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
-                       .Invoke(f.gexTree, {New MouseEventArgs(MouseButtons.Left, 1, cell.X + 5, cell.Y + 5, 0)})
-                   Ui.Pump()
+                   Ui.Click(f.gexTree, 0, 1)
                    Assert.Equal({Msg().คุณต้องการที่จะบันทึกการแก้ไขข้อมูลใช่หรือไม่, "บันทึกเสร็จเรียบร้อย"}, Ui.Messages.ToArray)
                    Assert.Equal("changed", Ui.Scalar("select remark from TAM_ApproveGroup where groupcode='OT-A'"))
                    Assert.Equal(1L, CLng(Ui.Scalar("select count(*) from TAM_ApproveGroup_LOG")))

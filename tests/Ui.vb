@@ -151,6 +151,18 @@ Public Module Ui
     End Sub
 
     ''' <summary>
+    ''' Presses and releases the mouse in a grid's cell, as a user would.
+    ''' </summary>
+    Public Sub Click(grid As DataGridView, column As Integer, row As Integer)
+        Dim cell As Drawing.Rectangle = grid.GetCellDisplayRectangle(column, row, False)
+        Dim args As New MouseEventArgs(MouseButtons.Left, 1, cell.X + cell.Width \ 2, cell.Y + cell.Height \ 2, 0)
+        For Each name As String In {"OnMouseDown", "OnMouseUp"}
+            GetType(DataGridView).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {args})
+        Next
+        Pump()
+    End Sub
+
+    ''' <summary>
     ''' Types into a field as a user would: it gets the focus, and leaving it hands the value on.
     ''' </summary>
     Public Sub Type(c As Control, text As String)
