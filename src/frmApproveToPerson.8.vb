@@ -152,6 +152,9 @@ Partial Class frmApproveToPerson
 
         Call loadDataSelect()
         Call SetDataBindings("TAM_Approvegroup", New Object() {Panel2})
+        ' Mono's binding parses a box's text whenever the box loses the focus, changed or not, and
+        ' keeps the focus while the text will not parse; a blank Sunday box is no value.
+        AddHandler ComboBox1.DataBindings("text").Parse, Sub(s As Object, c As ConvertEventArgs) If Equals(c.Value, "") Then c.Value = DBNull.Value
 
         If AppName <> "Comapny" Then
             Try

@@ -291,6 +291,23 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
+    Public Sub PmkBlankSundayBoxLetsTheFocusGoAndCancelWorks()
+        Ui.Run(Sub()
+                   Dim f = Ui.Open("m_OtLeave=leave", "TypeCaseProcess=PMK_30")
+                   Ui.Toolbar(f, "2")
+                   Ui.Type(f.txtPMK1, "1")
+                   Ui.Type(f.txtPMK2, "2")
+                   Ui.Toolbar(f, "4")
+                   Assert.Same(f.ComboBox1, f.ActiveControl)
+                   f.ActiveControl = f.txt_remark
+                   Assert.Same(f.txt_remark, f.ActiveControl)
+                   Ui.Toolbar(f, "5")
+                   Assert.Equal({"", ""}, {f.txtPMK1.Text, f.txtPMK2.Text})
+                   Assert.False(f.Panel2.Enabled)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub PmkStepRulesRefuseWrongPatterns()
         Ui.Run(Sub()
                    Dim f = Ui.Open("m_OtLeave=leave", "TypeCaseProcess=PMK_30")
