@@ -377,4 +377,53 @@ Public Class ScreenTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ImportFromExcelReplacesTheMembersOfTheNamedGroups()
+        Ui.Run(Sub()
+                   Dim f = Ui.Open("m_OtLeave=leave")
+                   Ui.Toolbar(f, "2")
+                   Ui.ChooseFile(f.OpenFileDialog1, Sheet("Members.xlsx"))
+                   f.btnImportExcel.PerformClick()
+                   Ui.Pump()
+                   Assert.Equal({ImportConfirm, "บันทึกเสร็จเรียบร้อย"}, Ui.Messages.ToArray)
+                   Assert.Equal({"6,7", "3", "23"}, {Members(1), Members(2), Members(3)})
+                   Assert.Equal(2, f.gexLeaveForm.RowCount)
+                   ' The sample beside the program is a .xls workbook.
+                   Ui.ChooseFile(f.OpenFileDialog1, IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ImportFormat", "ImportApproveLeaveSample.xls"))
+                   f.btnImportExcel.PerformClick()
+                   Ui.Pump()
+                   Assert.Equal({"6,7", "3"}, {Members(1), Members(2)})
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ImportRefusesABadSheetAndChangesNothing()
+        Ui.Run(Sub()
+                   Dim f = Ui.Open("m_OtLeave=leave")
+                   Ui.Toolbar(f, "2")
+                   Dim expect = Sub(file As String, message As String)
+                                    Ui.Messages.Clear()
+                                    Ui.ChooseFile(f.OpenFileDialog1, Sheet(file))
+                                    f.btnImportExcel.PerformClick()
+                                    Ui.Pump()
+                                    Assert.StartsWith(message, Ui.Messages.Last)
+                                    Assert.Equal({"3,4,5", "6", "23"}, {Members(1), Members(2), Members(3)})
+                                End Sub
+                   expect("UnknownEmployee.xlsx", "แถวที่ 4 หา รหัสพนักงาน X999 ในบริษัทฯ")
+                   expect("UnknownGroup.xlsx", "แถวที่ 3 หา ชื่อ user LV-Z ไม่พบ")
+                   expect("NoEmployeeHeader.xlsx", "เปิดไฟล์ Excel ไม่สำเร็จ เพราะ ")
+               End Sub)
+    End Sub
+
+    Private Const ImportConfirm As String = "พนักงาน จะโดนแทนที่ด้วย Excel (ทับการตั้งค่าเดิมไม่ได้เพิ่มต่อท้าย) คุณต้องการยืนยัน ใช่หรือไม่ ?"
+
+    Private Shared Function Sheet(name As String) As String
+        Return IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Sheets", name)
+    End Function
+
+    ' The group's members in TAM_ApproveLeaveCmb, by id, joined with commas.
+    Private Shared Function Members(groupID As Integer) As String
+        Return CStr(Ui.Scalar("select group_concat(cmbid) from (select cmbid from TAM_ApproveLeaveCmb where groupid=" & groupID & " order by cmbid)"))
+    End Function
+
 End Class

@@ -97,6 +97,19 @@ Public Module Ui
         Pending.Add(New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) act(CType(f, T))))
     End Sub
 
+    ''' <summary>
+    ''' The next time this file chooser shows, the file's path is typed into its name box and Open
+    ''' is pressed.
+    ''' </summary>
+    Public Sub ChooseFile(chooser As FileDialog, file As String)
+        Dim hidden = BindingFlags.NonPublic Or BindingFlags.Instance
+        Pending.Add(New KeyValuePair(Of Type, Action(Of Form))(GetType(CommonDialog).GetNestedType("DialogForm", BindingFlags.NonPublic),
+            Sub(f)
+                CType(GetType(FileDialog).GetField("fileNameComboBox", hidden).GetValue(chooser), ComboBox).Text = file
+                GetType(FileDialog).GetMethod("OnClickOpenSaveButton", hidden).Invoke(chooser, {chooser, EventArgs.Empty})
+            End Sub))
+    End Sub
+
     ' Posted from another thread, so it also runs inside the modal loops that an action opens.
     Private Sub Tick()
         _queued = 0
