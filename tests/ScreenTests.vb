@@ -383,15 +383,11 @@ Public Class ScreenTests
                    Dim f = Ui.Open("m_OtLeave=leave")
                    Ui.Toolbar(f, "2")
                    ' The sample beside the program is a .xls workbook.
-                   Ui.ChooseFile(f.OpenFileDialog1, IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ImportFormat", "ImportApproveLeaveSample.xls"))
-                   f.btnImportExcel.PerformClick()
-                   Ui.Pump()
+                   Import(f, IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ImportFormat", "ImportApproveLeaveSample.xls"))
                    Assert.Equal({ImportConfirm, "บันทึกเสร็จเรียบร้อย"}, Ui.Messages.ToArray)
                    Assert.Equal({"6,7", "6", "23"}, {Members(1), Members(2), Members(3)})
                    Assert.Equal(2, f.gexLeaveForm.RowCount)
-                   Ui.ChooseFile(f.OpenFileDialog1, Sheet("Members.xlsx"))
-                   f.btnImportExcel.PerformClick()
-                   Ui.Pump()
+                   Import(f, Sheet("Members.xlsx"))
                    Assert.Equal({"6,7", "3", "23"}, {Members(1), Members(2), Members(3)})
                End Sub)
     End Sub
@@ -403,9 +399,7 @@ Public Class ScreenTests
                    Ui.Toolbar(f, "2")
                    Dim expect = Sub(file As String, message As String)
                                     Ui.Messages.Clear()
-                                    Ui.ChooseFile(f.OpenFileDialog1, Sheet(file))
-                                    f.btnImportExcel.PerformClick()
-                                    Ui.Pump()
+                                    Import(f, Sheet(file))
                                     Assert.StartsWith(message, Ui.Messages.Last)
                                     Assert.Equal({"3,4,5", "6", "23"}, {Members(1), Members(2), Members(3)})
                                 End Sub
@@ -416,6 +410,13 @@ Public Class ScreenTests
     End Sub
 
     Private Const ImportConfirm As String = "พนักงาน จะโดนแทนที่ด้วย Excel (ทับการตั้งค่าเดิมไม่ได้เพิ่มต่อท้าย) คุณต้องการยืนยัน ใช่หรือไม่ ?"
+
+    ' "Import จาก Excel", with this file chosen in the file chooser.
+    Private Shared Sub Import(f As frmApproveToPerson, file As String)
+        Ui.ChooseFile(f.OpenFileDialog1, file)
+        f.btnImportExcel.PerformClick()
+        Ui.Pump()
+    End Sub
 
     Private Shared Function Sheet(name As String) As String
         Return IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Sheets", name)
