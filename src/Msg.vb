@@ -241,7 +241,7 @@ Public Class Msg
         พัก = "Lunch Time"
         เลิกงาน = "End working"
         ลาหักเงิน = "Leave without pay"
-        ลาไม่หักเงิน = "Leave without pay"
+        ลาไม่หักเงิน = "Leave with pay"
         กะต่อไป = "Next Shift"
         รายวัน = "Daily"
         รายเดือน = "Monthly"
@@ -693,7 +693,7 @@ Public Class Msg
                     For Each yC In xDropDown.Columns
                         yC.Caption = GetText(yC.Caption)
                         If yC.Tag & "" <> "" Then
-                            yC.DataMember = xC.Tag
+                            yC.DataMember = yC.Tag
                         End If
                     Next
                 Else
@@ -744,7 +744,7 @@ Public Class Msg
     Public บันทึกเสร็จเรียบร้อย As String = "บันทึกเสร็จเรียบร้อย"
     Public ข้อความ As String = "ข้อความ"
     Public คุณต้องการที่จะลบข้อมูลใช่หรือไม่ As String = "คุณต้องการที่จะลบข้อมูลใช่หรือไม่"
-    Public คุณต้องการที่จะลบกลุ่มอนุมัติใช่หรือไม่ As String = "คุณต้องการที่จะกลุ่มการอนุมัติ ใช่หรือไม่"
+    Public คุณต้องการที่จะลบกลุ่มอนุมัติใช่หรือไม่ As String = "คุณต้องการที่จะลบกลุ่มการอนุมัติ ใช่หรือไม่"
     Public คุณต้องการที่จะบันทึกการเพิ่มใช่หรือไม่ As String = "คุณต้องการที่จะบันทึกการเพิ่มใช่หรือไม่"
     Public คำเตือน As String = "คำเตือน"
     Public มีค่าเป็นว่างไม่ได้ As String = "มีค่าเป็นว่างไม่ได้"

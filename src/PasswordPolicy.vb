@@ -1,12 +1,13 @@
 ''' <summary>
 ''' Holds the password and approval policy read from TAM_ConfigProgramTime. One cached copy backs
-''' IsStrongPassword, and Save writes a given copy back to the table.
+''' IsStrongPassword, and Save writes a given copy back to the table and drops the cached one.
 ''' </summary>
 Public Class PasswordPolicy
 
 #Region "Private Members"
 
     Private Shared _Instance As PasswordPolicy
+    Private _Loaded As Boolean = False
     Private _PasswordExpire As Boolean = False
     Private _PasswordExpireWeb As Boolean = False
     Private _PasswordExpireDay As Byte
@@ -160,16 +161,17 @@ Public Class PasswordPolicy
                     End Try
                 End Using
             End Using
+            _Loaded = True
         Catch ex As Exception
         End Try
     End Sub
 
     ''' <summary>
-    ''' The policy is created on first use and then kept for the life of the process. Values changed
-    ''' through Save are not re-read into this cached copy.
+    ''' The policy is created on first use and then kept until Save writes a new one. A copy whose
+    ''' query failed is not kept, so the next use reads the table again.
     ''' </summary>
     Private Shared Function Instance() As PasswordPolicy
-        If _Instance Is Nothing Then
+        If _Instance Is Nothing OrElse Not _Instance._Loaded Then
             _Instance = New PasswordPolicy
         End If
         Return _Instance
@@ -402,6 +404,7 @@ Public Class PasswordPolicy
         Using conn As New connExecute
             conn.ExecuteNonQuery(sSQL)
         End Using
+        _Instance = Nothing
     End Sub
 
     ''' <summary>

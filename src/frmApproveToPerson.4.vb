@@ -613,6 +613,7 @@ Partial Public Class frmApproveToPerson
 
                 Catch ex As DBConcurrencyException
                     cn.Rollback()
+                    Throw ex
                 Catch ex As Exception
                     cn.Rollback()
                     Throw ex

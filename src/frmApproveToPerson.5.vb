@@ -57,7 +57,7 @@ Partial Public Class frmApproveToPerson
 
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub

@@ -129,19 +129,18 @@ Partial Public Class frmApproveToPerson
                 Dim personcode As String
                 personcode = ""
                 ' Appending "" turns a DBNull person code into an empty string, so the blank test
-                ' can run on slots whose person is missing. An empty slot also passes this test,
-                ' because its flags stayed False.
-                If p1ResignStatus = False OrElse p1chkDeletePerson = False OrElse r("p1personcode") & "" = "" Then
+                ' can run on slots whose person is missing. An empty slot is passed over.
+                If Not IsDBNull(r("personid1")) AndAlso (p1ResignStatus = False OrElse p1chkDeletePerson = False OrElse r("p1personcode") & "" = "") Then
                     personcode = r("p1personcode") & " " & r("p1fnamet")
-                ElseIf p2ResignStatus = False OrElse p2chkDeletePerson = False OrElse r("p2personcode") & "" = "" Then
+                ElseIf Not IsDBNull(r("personid2")) AndAlso (p2ResignStatus = False OrElse p2chkDeletePerson = False OrElse r("p2personcode") & "" = "") Then
                     personcode = r("p2personcode") & " " & r("p2fnamet")
-                ElseIf p3ResignStatus = False OrElse p3chkDeletePerson = False OrElse r("p3personcode") & "" = "" Then
+                ElseIf Not IsDBNull(r("personid3")) AndAlso (p3ResignStatus = False OrElse p3chkDeletePerson = False OrElse r("p3personcode") & "" = "") Then
                     personcode = r("p3personcode") & " " & r("p3fnamet")
-                ElseIf p4ResignStatus = False OrElse p4chkDeletePerson = False OrElse r("p4personcode") & "" = "" Then
+                ElseIf Not IsDBNull(r("personid4")) AndAlso (p4ResignStatus = False OrElse p4chkDeletePerson = False OrElse r("p4personcode") & "" = "") Then
                     personcode = r("p4personcode") & " " & r("p4fnamet")
-                ElseIf p5ResignStatus = False OrElse p5chkDeletePerson = False OrElse r("p5personcode") & "" = "" Then
+                ElseIf Not IsDBNull(r("personid5")) AndAlso (p5ResignStatus = False OrElse p5chkDeletePerson = False OrElse r("p5personcode") & "" = "") Then
                     personcode = r("p5personcode") & " " & r("p5fnamet")
-                ElseIf p6ResignStatus = False OrElse p6chkDeletePerson = False OrElse r("p6personcode") & "" = "" Then
+                ElseIf Not IsDBNull(r("personid6")) AndAlso (p6ResignStatus = False OrElse p6chkDeletePerson = False OrElse r("p6personcode") & "" = "") Then
                     personcode = r("p6personcode") & " " & r("p6fnamet")
                 End If
                 ' Option Compare Text makes "e" match as well. Any other Sys.Lang value gets the

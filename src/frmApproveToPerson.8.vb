@@ -492,6 +492,7 @@ Partial Class frmApproveToPerson
 
         End Try
         frmCopy.ShowDialog()
+        frmCopy.Dispose()
 
     End Sub
 End Class

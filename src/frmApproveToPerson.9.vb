@@ -72,6 +72,7 @@ Partial Public Class frmApproveToPerson
                     SheetName = CStr(conObj.GetSchema("Tables").Rows(0)("TABLE_NAME"))
                 Catch ex As Exception
                     MsgBox("หา SheetName ไม่ได้ : " & ex.Message)
+                    conObj.Close()
                     Exit Sub
                 End Try
                 conObj.Close()
@@ -165,7 +166,7 @@ Partial Public Class frmApproveToPerson
                 End If
                 ' Each group code must match exactly one group of this company. Zero or several
                 ' matches stop the import before anything is written.
-                rows = tb_user.Select("groupcode='" & r("กลุ่มอนุมัติ") & "'")
+                rows = tb_user.Select("groupcode='" & (r("กลุ่มอนุมัติ") & "").Replace("'", "''") & "'")
                 If rows.Length = 0 Then
                     MessageBox.Show("แถวที่ " & iRow & " หา ชื่อ user " & r("กลุ่มอนุมัติ") & " ไม่พบ ", "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub

@@ -23,7 +23,7 @@ Public Class frmSetApprove
     ''' <summary>
     ''' Filled at indexes 1 to 7 and read with iCmb as the index. Slot 0 stays empty.
     ''' </summary>
-    Private strCbmName(7) As String
+    Private strCbmName(11) As String
     Private TMsg As New Msg
     Private _OtLeave As String = "ot"
 
@@ -82,6 +82,7 @@ Public Class frmSetApprove
             strCbmName(6) = L_Cmb6
             strCbmName(7) = "พนักงาน"
         End If
+        strCbmName(11) = strCbmName(7)
 
         Dim f As String = "frmSetGroupDiligent"
 
@@ -393,8 +394,9 @@ Public Class frmSetApprove
         sql &= " PNM_Cmb" & iCmb & ".Cmb" & iCmb & "ID is not null and pnt_person.CompanyID=" & m_CompanyID
         If rdb_IDEmp.Checked Then
 
+            ' With only one bound chosen, both ends take it, so that one unit is matched.
             sql &= " and PNM_Cmb{0}.Cmb{0}code between '{1}' and '{2}'"
-            sql = String.Format(sql, iCmb, Trim(mccS_Emp.Text & "").Replace("'", "''"), Trim(mccE_Emp.Text & "").Replace("'", "''"))
+            sql = String.Format(sql, iCmb, Trim(If(mccS_Emp.Text & "" <> "", mccS_Emp.Text, mccE_Emp.Text) & "").Replace("'", "''"), Trim(If(mccE_Emp.Text & "" <> "", mccE_Emp.Text, mccS_Emp.Text) & "").Replace("'", "''"))
         End If
 
         da_.GetDataset(ds_Table, sql & String.Format(" order by PNM_Cmb{0}.Cmb{0}code", iCmb), "Person")

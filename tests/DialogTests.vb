@@ -118,6 +118,8 @@ Public Class DialogTests
                    Assert.Equal({"OT-A", "OT-U"}, Search(1, "สมศรี"))
                    Assert.Equal({"OT-B"}, Search(2, "E005"))
                    Assert.Equal({"WF-A"}, Search(2, "วิชัย", otLeave:="welfare"))
+                   Ui.Scalar("update TAM_ApproveGroup set personid5 = 5, personid6 = 6 where groupcode = 'OT-B'")
+                   Assert.Equal({"OT-B"}, Search(1, "อรุณี"))
                    Assert.Empty(Ui.Messages)
                End Sub)
     End Sub
@@ -165,6 +167,9 @@ Public Class DialogTests
                    Tick(d.gexPerson, "code", "E002")
                    d.Button1.PerformClick()
                    Assert.Equal({"E002"}, d.m_Person.Rows.Cast(Of DataRow).Select(Function(r) r("code").ToString).ToArray)
+                   Dim all = Chooser(11, "ot")
+                   Assert.Equal("รหัส พนักงาน", all.gexPerson.RootTable.Columns("Cmb1Code").Caption)
+                   Assert.Equal({"E001", "E002", "E006", "E007", "E008"}, Column(all.gexPerson, "code"))
                End Sub)
     End Sub
 

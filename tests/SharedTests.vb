@@ -29,6 +29,15 @@ Public Class SharedTests
                    Assert.False(PasswordPolicy.IsStrongPassword("a#b!c"))
                    Assert.False(PasswordPolicy.IsStrongPassword("abcdefgh_"))
                    Assert.True(PasswordPolicy.IsStrongPassword(" ab#cd!e "))
+                   again.PasswordStrongChar = 4
+                   PasswordPolicy.Save(again)
+                   Assert.True(PasswordPolicy.IsStrongPassword("a#b!c"))
+                   Dim db = Sys.sqlcon
+                   Sys.sqlcon = "Data Source=/nonexistent/approve.db"
+                   ForgetCachedPolicy()
+                   PasswordPolicy.IsStrongPassword("a")
+                   Sys.sqlcon = db
+                   Assert.False(PasswordPolicy.IsStrongPassword("a"))
                    Ui.Scalar("update TAM_ConfigProgramTime set PasswordStrong = 0")
                    ForgetCachedPolicy()
                    Assert.True(PasswordPolicy.IsStrongPassword(""))
@@ -110,20 +119,24 @@ Public Class SharedTests
                    Assert.Equal("Nearby", m.GetText("ใกล้เคียง"))
                    Assert.Equal("ไม่มี", m.GetText("ไม่มี"))
                    Assert.Equal("Change Holiday", m.สับเปลี่ยนวันหยุด)
+                   Assert.Equal("Leave with pay", m.ลาไม่หักเงิน)
                    Assert.Equal("Do you want to deleted G1 ?", m("G1"))
 
                    Dim form As New Form With {.Text = "ตรงเงื่อนไข"}
                    Dim button As New Button With {.Text = "Copy รายการที่เลือกไปยัง"}
                    Dim grid As New Janus.Windows.GridEX.GridEX
-                   grid.DesignTimeLayout = New Janus.Windows.GridEX.GridEXLayout With {.LayoutString = "column name|name|ชื่อ|100|tag=Name,nameE" & vbLf & "column code|code|ใกล้เคียง|50"}
+                   grid.DesignTimeLayout = New Janus.Windows.GridEX.GridEXLayout With {.LayoutString = "column name|name|ชื่อ|100|tag=Name,nameE" & vbLf & "column code|code|ใกล้เคียง|50" & vbLf &
+                       "dropdown people|PersonID|FnameT" & vbLf & "column person|personid1|ผู้อนุมัติ|80|tag=FnameE|dropdown=people"}
                    form.Controls.Add(button)
                    form.Controls.Add(grid)
+                   grid.RootTable.Columns("person").DropDown.Columns.Add(New Janus.Windows.GridEX.GridEXColumn With {.Key = "last", .DataMember = "LnameT", .Tag = "LnameE"})
                    m.SetCtrl(form)
                    Assert.Equal("Whole word", form.Text)
                    Assert.Equal("Copy to", button.Text)
                    Assert.Equal("Name", grid.RootTable.Columns("name").Caption)
                    Assert.Equal("nameE", grid.RootTable.Columns("name").DataMember)
                    Assert.Equal("Nearby", grid.RootTable.Columns("code").Caption)
+                   Assert.Equal("LnameE", grid.RootTable.Columns("person").DropDown.Columns("last").DataMember)
                End Sub)
     End Sub
 
