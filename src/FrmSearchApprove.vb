@@ -52,7 +52,7 @@ Public Class FrmSearchApprove
     End Sub
 #End Region
 
-    Private Sub frmSearch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmSearchApprove_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If Sys.Ck_TypeProgram_Eco <> 1 Then
             BackColor = Color.FromArgb(194, 62, 182)
             Panel1.BackColor = Color.FromArgb(255, 192, 255)
@@ -380,9 +380,9 @@ Public Class FrmSearchApprove
     End Sub
 
 
-    Private Sub txtFind_KeyPress1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtFind.KeyPress
+    Private Sub txtFind_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtFind.KeyPress
         ' Enter only moves focus to the Find button; a second Enter presses it.
-        If Asc(e.KeyChar) = 13 Then
+        If Asc(e.KeyChar) = Keys.Enter Then
             bttFind.Focus()
 
         End If

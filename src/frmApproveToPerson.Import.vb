@@ -43,7 +43,7 @@ Partial Public Class frmApproveToPerson
         End Try
     End Sub
 
-    Private Sub Button23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImportExcel.Click
+    Private Sub btnImportExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImportExcel.Click
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim da As System.Data.OleDb.OleDbDataAdapter
             Dim m_conString As String = ""

@@ -3,7 +3,7 @@ Option Compare Text
 Partial Class frmApproveToPerson
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmsetShift_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmApproveToPerson_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If Ck_TypeProgram_Eco <> 1 Then
             tlbMenubar.EndColor = Color.FromArgb(235, 192, 231)
             tlbMenubar.OverEndColor = Color.FromArgb(194, 62, 182)
@@ -390,7 +390,7 @@ Partial Class frmApproveToPerson
 
     End Sub
 
-    Private Sub frmsetShift_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub frmApproveToPerson_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         ' Enter moves focus to the next control like Tab. Handled stops the Enter key from
         ' reaching the control.
         If Asc(e.KeyChar) = Keys.Enter Then
@@ -399,7 +399,7 @@ Partial Class frmApproveToPerson
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_select.Click
+    Private Sub btn_select_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_select.Click
         Dim frmSet As frmSetApprove
         Dim row2 As DataRow, row As DataRow
 
@@ -429,7 +429,7 @@ Partial Class frmApproveToPerson
     End Sub
 
 
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim frmCopy As frmCopyTo
         Dim record As Janus.Windows.GridEX.GridEXRow
 

@@ -4,19 +4,6 @@ Partial Public Class frmApproveToPerson
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Another name for PMKApprovePattern, which holds the comma-joined approval steps for leave
-    ''' under the PMK_30 process; nothing sets this one.
-    ''' </summary>
-    Private JALTELIXApprovePattern As String
-
-    Friend WithEvents txtJALTELIX3 As System.Windows.Forms.TextBox
-    Friend WithEvents txtJALTELIX2 As System.Windows.Forms.TextBox
-    Friend WithEvents txtJALTELIX1 As System.Windows.Forms.TextBox
-    Friend WithEvents txtJALTELIX6 As System.Windows.Forms.TextBox
-    Friend WithEvents txtJALTELIX5 As System.Windows.Forms.TextBox
-    Friend WithEvents txtJALTELIX4 As System.Windows.Forms.TextBox
-
-    ''' <summary>
     ''' Returns True after showing a message and moving focus to the first failing field. Returns
     ''' False when every check for the current client and request type passes. Checks stop at the
     ''' first failure, so their order decides which field is reported.
@@ -392,7 +379,7 @@ Partial Public Class frmApproveToPerson
                             GoTo _Msg
                         End If
                     Catch ex As Exception
-                        msg = TMsg.ไม่สามารถบันทึกได้ & Chr(13) & ex.Message
+                        msg = TMsg.ไม่สามารถบันทึกได้ & ControlChars.Cr & ex.Message
                     End Try
 ' Reached by the GoTo jumps and by falling out of the Try. An empty msg here means every step
 ' check passed.

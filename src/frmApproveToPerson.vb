@@ -253,7 +253,7 @@ Partial Public Class frmApproveToPerson
     End Sub
 
     ''' <summary>
-    ''' The status panels are owner-drawn: each shows its text, after its icon if it has one.
+    ''' The status panels are owner-drawn: each shows its text.
     ''' </summary>
     Private Sub StatusBar1_DrawItem(ByVal sender As Object, ByVal e As StatusBarDrawItemEventArgs) Handles StatusBar1.DrawItem
         TextRenderer.DrawText(e.Graphics, e.Panel.Text, e.Font, e.Bounds, Color.Black, TextFormatFlags.VerticalCenter)
