@@ -135,15 +135,15 @@ Partial Public Class frmApproveToPerson
                 m_TableName = "TAM_ApproveTimeInoutGroup"
             End If
 
-            Dim m_type As Object
+            Dim sqlGroups As Object
             Try
                 ds_Table.Tables("ADM_User").Clear()
             Catch ex As Exception
 
             End Try
-            m_type = "select *  from " + m_TableName + " where companyid = " & m_CompanyID
-            da_Table.GetDataset(ds_select, m_type, "ADM_User")
-            Dim tb_user As Object = ds_select.Tables("ADM_User")
+            sqlGroups = "select *  from " + m_TableName + " where companyid = " & m_CompanyID
+            da_Table.GetDataset(ds_select, sqlGroups, "ADM_User")
+            Dim tb_group As Object = ds_select.Tables("ADM_User")
 
             Dim iRow As Integer = 1
             For Each r As DataRow In dt.Rows
@@ -166,7 +166,7 @@ Partial Public Class frmApproveToPerson
                 End If
                 ' Each group code must match exactly one group of this company. Zero or several
                 ' matches stop the import before anything is written.
-                rows = tb_user.Select("groupcode='" & (r("กลุ่มอนุมัติ") & "").Replace("'", "''") & "'")
+                rows = tb_group.Select("groupcode='" & (r("กลุ่มอนุมัติ") & "").Replace("'", "''") & "'")
                 If rows.Length = 0 Then
                     MessageBox.Show("แถวที่ " & iRow & " หา ชื่อ user " & r("กลุ่มอนุมัติ") & " ไม่พบ ", "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub

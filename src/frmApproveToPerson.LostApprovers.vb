@@ -51,7 +51,7 @@ Partial Public Class frmApproveToPerson
         If ds_Table.Tables("lostapproveperson").Rows.Count > 0 Then
             ' The list window is created only once at least one row exists. Buttons are added to
             ' its FlowLayoutPanel1 in query order.
-            Dim inner As New frmShowLostApprovePerson
+            Dim frmLost As New frmShowLostApprovePerson
             For Each r As DataRow In ds_Table.Tables("lostapproveperson").Rows
                 Dim btnlostapproveperson As New Button
                 btnlostapproveperson.Width = 400
@@ -162,13 +162,13 @@ Partial Public Class frmApproveToPerson
                 End If
                 ' All buttons share Button_Click, and the Tag set above is what tells them apart.
                 AddHandler btnlostapproveperson.Click, AddressOf Button_Click
-                inner.FlowLayoutPanel1.Controls.Add(btnlostapproveperson)
+                frmLost.FlowLayoutPanel1.Controls.Add(btnlostapproveperson)
             Next
             ' Show is modeless, so this method returns at once and the list window stays open
             ' beside this form. TopMost keeps it above other windows. Each call opens a further
             ' window with its own set of buttons.
-            inner.TopMost = True
-            inner.Show()
+            frmLost.TopMost = True
+            frmLost.Show()
         End If
     End Sub
 

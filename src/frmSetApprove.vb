@@ -21,7 +21,7 @@ Public Class frmSetApprove
     Private _iCmb As Integer
 
     ''' <summary>
-    ''' Filled at indexes 1 to 7 and read with iCmb as the index. Slot 0 stays empty.
+    ''' Filled at indexes 1 to 7 and 11 and read with iCmb as the index. Slot 0 stays empty.
     ''' </summary>
     Private strCbmName(11) As String
     Private TMsg As New Msg
@@ -83,8 +83,6 @@ Public Class frmSetApprove
             strCbmName(7) = "พนักงาน"
         End If
         strCbmName(11) = strCbmName(7)
-
-        Dim f As String = "frmSetGroupDiligent"
 
         If Lang = "E" Then
             Label1.Text = "**Red item is duplicate**"
@@ -367,6 +365,8 @@ Public Class frmSetApprove
             sql &= String.Format(" left outer join TAM_ApproveLeaveCmb on PNM_Cmb{0}.cmb{0}id = TAM_ApproveLeaveCmb.cmbid ", iCmb)
             sql &= " left outer join TAM_ApproveLeaveGroup as g on TAM_ApproveLeaveCmb.groupid = g.groupid "
         ElseIf m_OtLeave = "Welfare" Then
+            ' Option Compare Text makes these string comparisons case-insensitive, so "Welfare"
+            ' still matches the lowered value the setter stores.
             sql &= String.Format(" left outer join TAM_ApproveWelfareCmb on PNM_Cmb{0}.cmb{0}id = TAM_ApproveWelfareCmb.cmbid ", iCmb)
             sql &= " left outer join TAM_ApproveWelfareGroup as g on TAM_ApproveWelfareCmb.groupid = g.groupid "
         ElseIf m_OtLeave = "allowance" Then
@@ -379,8 +379,6 @@ Public Class frmSetApprove
             sql &= String.Format(" left outer join TAM_ApproveAllegroCmb on PNM_Cmb{0}.cmb{0}id = TAM_ApproveAllegroCmb.cmbid ", iCmb)
             sql &= " left outer join TAM_ApproveAllegroGroup as g on TAM_ApproveAllegroCmb.groupid = g.groupid "
         ElseIf m_OtLeave = "fenlador" Then
-            ' Option Compare Text makes these string comparisons case-insensitive, so "Welfare"
-            ' still matches the lowered value the setter stores.
             sql &= String.Format(" left outer join TAM_ApproveFenladorCmb on PNM_Cmb{0}.cmb{0}id = TAM_ApproveFenladorCmb.cmbid ", iCmb)
             sql &= " left outer join TAM_ApproveFenladorGroup as g on TAM_ApproveFenladorCmb.groupid = g.groupid "
         ElseIf m_OtLeave = "income" Then
@@ -540,7 +538,7 @@ Public Class frmSetApprove
     ''' </summary>
     Private Sub Load_DataSelect()
         Dim sql As String
-        Dim condition As String
+        Dim sqlCmb1 As String
         Dim sqlCmb2 As String
         Dim sqlCmb3 As String
         Dim sqlCmb4 As String
@@ -552,7 +550,7 @@ Public Class frmSetApprove
         ' DataSet table lookup ignores case when only one table matches, so "User" finds "user".
         mccUser.SetDataBinding(ds_Table, "User")
 
-        condition = " SELECT DISTINCT PNM_Cmb1.Cmb1ID as ID, PNM_Cmb1.Cmb1Code as cmCode, PNM_Cmb1.Cmb1NameT as cmName , PNM_Cmb1.Cmb1Code + ' ' +  PNM_Cmb1.Cmb1NameT as CmCode_Name  " & SqlForm
+        sqlCmb1 = " SELECT DISTINCT PNM_Cmb1.Cmb1ID as ID, PNM_Cmb1.Cmb1Code as cmCode, PNM_Cmb1.Cmb1NameT as cmName , PNM_Cmb1.Cmb1Code + ' ' +  PNM_Cmb1.Cmb1NameT as CmCode_Name  " & SqlForm
         sqlCmb2 = " SELECT DISTINCT PNM_Cmb2.Cmb2ID as ID, PNM_Cmb2.Cmb2Code as cmCode, PNM_Cmb2.Cmb2NameT as cmName , PNM_Cmb2.Cmb2Code + ' ' +  PNM_Cmb2.Cmb2NameT as CmCode_Name  " & SqlForm
         sqlCmb3 = " SELECT DISTINCT PNM_Cmb3.Cmb3ID as ID, PNM_Cmb3.Cmb3Code as cmCode, PNM_Cmb3.Cmb3NameT as cmName , PNM_Cmb3.Cmb3Code + ' ' +  PNM_Cmb3.Cmb3NameT as CmCode_Name   " & SqlForm
         sqlCmb4 = " SELECT DISTINCT PNM_Cmb4.Cmb4ID as ID, PNM_Cmb4.Cmb4Code as cmCode, PNM_Cmb4.Cmb4NameT as cmName , PNM_Cmb4.Cmb4Code + ' ' +  PNM_Cmb4.Cmb4NameT as CmCode_Name   " & SqlForm
@@ -560,7 +558,7 @@ Public Class frmSetApprove
         sqlCmb6 = " SELECT DISTINCT PNM_Cmb6.Cmb6ID as ID, PNM_Cmb6.Cmb6Code as cmCode, PNM_Cmb6.Cmb6NameT as cmName , PNM_Cmb6.Cmb6Code + ' ' +  PNM_Cmb6.Cmb6NameT as CmCode_Name   " & SqlForm
 
         If Lang = "E" Then
-            condition = " SELECT DISTINCT PNM_Cmb1.Cmb1ID as ID, PNM_Cmb1.Cmb1Code as cmCode, isnull(PNM_Cmb1.Cmb1NameE,'-') as cmName , PNM_Cmb1.Cmb1Code + ' ' +  PNM_Cmb1.Cmb1NameE as CmCode_Name  " & SqlForm
+            sqlCmb1 = " SELECT DISTINCT PNM_Cmb1.Cmb1ID as ID, PNM_Cmb1.Cmb1Code as cmCode, isnull(PNM_Cmb1.Cmb1NameE,'-') as cmName , PNM_Cmb1.Cmb1Code + ' ' +  PNM_Cmb1.Cmb1NameE as CmCode_Name  " & SqlForm
             sqlCmb2 = " SELECT DISTINCT PNM_Cmb2.Cmb2ID as ID, PNM_Cmb2.Cmb2Code as cmCode, isnull(PNM_Cmb2.Cmb2NameE,'-') as cmName , PNM_Cmb2.Cmb2Code + ' ' +  PNM_Cmb2.Cmb2NameE as CmCode_Name  " & SqlForm
             sqlCmb3 = " SELECT DISTINCT PNM_Cmb3.Cmb3ID as ID, PNM_Cmb3.Cmb3Code as cmCode, isnull(PNM_Cmb3.Cmb3NameE,'-') as cmName , PNM_Cmb3.Cmb3Code + ' ' +  PNM_Cmb3.Cmb3NameE as CmCode_Name   " & SqlForm
             sqlCmb4 = " SELECT DISTINCT PNM_Cmb4.Cmb4ID as ID, PNM_Cmb4.Cmb4Code as cmCode, isnull(PNM_Cmb4.Cmb4NameE,'-') as cmName , PNM_Cmb4.Cmb4Code + ' ' +  PNM_Cmb4.Cmb4NameE as CmCode_Name   " & SqlForm
@@ -576,7 +574,7 @@ Public Class frmSetApprove
             mccS_Emp.SetDataBinding(ds_Table, "Rdb_IDEmp")
             mccE_Emp.SetDataBinding(ds_Table, "Rdb_IDEmp")
 
-            sql = condition & L_Wh
+            sql = sqlCmb1 & L_Wh
             da_.GetDataset(ds_Table, sql, "CM1")
             mccS_Cm1.SetDataBinding(ds_Table, "CM1")
             mccE_Cm1.SetDataBinding(ds_Table, "CM1")
